@@ -139,7 +139,7 @@ Public Class frm_Main
     End Sub
 
     Private Sub Menu_Manual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Manual.Click
-        Dim ManualFileName As String = AppPath & "\CL-70F Utility Software Guide_" & UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstLanguage & ".pdf"
+        Dim ManualFileName As String = AppPath & "\CL-70F Utility Software Guide_" & UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstLanguage & ".pdf"
 
         If System.IO.File.Exists(ManualFileName) Then
             System.Diagnostics.Process.Start(ManualFileName)
@@ -524,84 +524,84 @@ Public Class frm_Main
         Dim RegUtility(5) As Microsoft.Win32.RegistryKey
 
         If System.Environment.Is64BitOperatingSystem Then
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Utility")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Manual")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Manual")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\CL-70F Tool")
+            RegUtility(UPDATE_ITEM.ITEM_UTILITY) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Utility")
+            RegUtility(UPDATE_ITEM.ITEM_C700MANUAL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Manual")
+            RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\Manual")
+            RegUtility(UPDATE_ITEM.ITEM_C7000TOOL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\SYVOZA JALNEVO, INC.\CL-70F\CL-70F Tool")
         Else
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Utility")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Manual")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Manual")
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\CL-70F Tool")
+            RegUtility(UPDATE_ITEM.ITEM_UTILITY) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Utility")
+            RegUtility(UPDATE_ITEM.ITEM_C700MANUAL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Manual")
+            RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\Manual")
+            RegUtility(UPDATE_ITEM.ITEM_C7000TOOL) = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\SYVOZA JALNEVO, INC.\CL-70F\CL-70F Tool")
         End If
 
-        If RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP) Is Nothing Then
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).BeforeVersion = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstPath = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstLanguage = ""
+        If RegUtility(UPDATE_ITEM.ITEM_UTILITY) Is Nothing Then
+            UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).BeforeVersion = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstPath = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstLanguage = ""
         Else
             Try
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).BeforeVersion = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP).GetValue("Version"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstPath = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP).GetValue("Path"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstLanguage = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP).GetValue("Language"))
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).BeforeVersion = CStr(RegUtility(UPDATE_ITEM.ITEM_UTILITY).GetValue("Version"))
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstPath = CStr(RegUtility(UPDATE_ITEM.ITEM_UTILITY).GetValue("Path"))
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstLanguage = CStr(RegUtility(UPDATE_ITEM.ITEM_UTILITY).GetValue("Language"))
             Catch ex As System.NullReferenceException
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).BeforeVersion = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstPath = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_APP).InstLanguage = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).BeforeVersion = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstPath = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).InstLanguage = ""
             End Try
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_APP).Close()
+            RegUtility(UPDATE_ITEM.ITEM_UTILITY).Close()
         End If
 
-        If RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE) Is Nothing Then
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).BeforeVersion = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstPath = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstLanguage = ""
+        If RegUtility(UPDATE_ITEM.ITEM_C700MANUAL) Is Nothing Then
+            UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).BeforeVersion = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstPath = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstLanguage = ""
         Else
             Try
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).BeforeVersion = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE).GetValue("Version"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstPath = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE).GetValue("Path"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstLanguage = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE).GetValue("Language"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).BeforeVersion = CStr(RegUtility(UPDATE_ITEM.ITEM_C700MANUAL).GetValue("Version"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstPath = CStr(RegUtility(UPDATE_ITEM.ITEM_C700MANUAL).GetValue("Path"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstLanguage = CStr(RegUtility(UPDATE_ITEM.ITEM_C700MANUAL).GetValue("Language"))
             Catch ex As System.NullReferenceException
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).BeforeVersion = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstPath = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_NATIVE).InstLanguage = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).BeforeVersion = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstPath = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstLanguage = ""
             End Try
 
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_NATIVE).Close()
+            RegUtility(UPDATE_ITEM.ITEM_C700MANUAL).Close()
         End If
 
-        If RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB) Is Nothing Then
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).BeforeVersion = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstPath = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstLanguage = ""
+        If RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL) Is Nothing Then
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).BeforeVersion = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstPath = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstLanguage = ""
         Else
             Try
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).BeforeVersion = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB).GetValue("Version"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstPath = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB).GetValue("Path"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstLanguage = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB).GetValue("Language"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).BeforeVersion = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL).GetValue("Version"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstPath = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL).GetValue("Path"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstLanguage = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL).GetValue("Language"))
             Catch ex As System.NullReferenceException
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).BeforeVersion = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstPath = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_LIB).InstLanguage = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).BeforeVersion = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstPath = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).InstLanguage = ""
             End Try
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_LIB).Close()
+            RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL).Close()
         End If
 
-        If RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM) Is Nothing Then
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).BeforeVersion = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstPath = ""
-            UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstLanguage = ""
+        If RegUtility(UPDATE_ITEM.ITEM_C7000TOOL) Is Nothing Then
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).BeforeVersion = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstPath = ""
+            UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstLanguage = ""
         Else
             Try
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).BeforeVersion = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM).GetValue("Version"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstPath = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM).GetValue("Path"))
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstLanguage = CStr(RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM).GetValue("Language"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).BeforeVersion = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000TOOL).GetValue("Version"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstPath = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000TOOL).GetValue("Path"))
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstLanguage = CStr(RegUtility(UPDATE_ITEM.ITEM_C7000TOOL).GetValue("Language"))
             Catch ex As System.NullReferenceException
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).BeforeVersion = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstPath = ""
-                UpdateInfor(UPDATE_INFOR.UPDATE_INFOR_COM).InstLanguage = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).BeforeVersion = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstPath = ""
+                UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL).InstLanguage = ""
             End Try
-            RegUtility(FORMER_UTILITY.FORMER_UTILITY_COM).Close()
+            RegUtility(UPDATE_ITEM.ITEM_C7000TOOL).Close()
         End If
     End Sub
 

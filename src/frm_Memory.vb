@@ -20,7 +20,7 @@ Public Class frm_Memory
         Dim Retry As Integer = 0                     'リトライカウンタ
         Dim CommRc As Long = 0&                      '復帰信号
 
-        Me.Text = My.Resources.ReString_MemManag
+        Me.Text = My.Resources.MyResources.ReString_MemManag
 
         '1nm Step Spectrum Items
         MonitorValue.Spectrum_1nmStep.MinWavelength = 380
@@ -131,7 +131,7 @@ Public Class frm_Memory
         If (ListBox_Title.SelectedIndex >= 0) Then
             If (ListBox_LinkValue.SelectedIndex >= 0) Then
                 With ListBox_LinkValue
-                    GroupBox_Index.Text = My.Resources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
+                    GroupBox_Index.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
                     Button_SelectAll.Enabled = IIf(.SelectedItems.Count = .Items.Count, False, True)
                     Button_ClearAll.Enabled = IIf(.SelectedItems.Count = 0, False, True)
                     Button_Preview.Enabled = IIf(.SelectedItems.Count = 1, True, False)
@@ -161,7 +161,7 @@ Public Class frm_Memory
         Dim Sequence As Integer                     '制御順序番号
         Dim CommRc As Long = 0&                     '復帰信号
 
-        If (MessageBox.Show(My.Resources.ReString_MemoryDelete_1 & vbCrLf & My.Resources.ReString_OKCheck, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes) Then
+        If (MessageBox.Show(My.Resources.MyResources.ReString_MemoryDelete_1 & vbCrLf & My.Resources.MyResources.ReString_OKCheck, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes) Then
             Cursor.Current = Cursors.WaitCursor
 
             Sequence = 0
@@ -207,7 +207,7 @@ Public Class frm_Memory
         Dim Sequence As Integer                     '制御順序番号
         Dim CommRc As Long = 0&                     '復帰信号
 
-        If (MessageBox.Show(My.Resources.ReString_MemoryDelete_2 & vbCrLf & My.Resources.ReString_OKCheck, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes) Then
+        If (MessageBox.Show(My.Resources.MyResources.ReString_MemoryDelete_2 & vbCrLf & My.Resources.MyResources.ReString_OKCheck, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes) Then
             Cursor.Current = Cursors.WaitCursor
 
             ' With a single reading left the whole title is deleted instead, and the title list
@@ -289,7 +289,7 @@ Public Class frm_Memory
         Dim ListCount As Integer
         With FolderDialog
             '上部に表示する説明テキストを指定する
-            .Description = My.Resources.ReString_FolderSelect
+            .Description = My.Resources.MyResources.ReString_FolderSelect
             'ルートフォルダを指定する
             ' デフォルトでDesktop
             .RootFolder = Environment.SpecialFolder.Desktop
@@ -349,7 +349,7 @@ Public Class frm_Memory
                 ' Each SetSelected raises SelectedIndexChanged, so the handler runs once per item.
                 .SetSelected(DataCount, True)
             Next
-            GroupBox_Index.Text = My.Resources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
+            GroupBox_Index.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
         End With
         ' Also covers an empty list, where no event fires.
         ListBox_LinkValue_SelectedIndexChanged(Nothing, Nothing)
@@ -361,7 +361,7 @@ Public Class frm_Memory
             For DataCount = 0 To (ListBox_LinkValue.Items.Count - 1)
                 .SetSelected(DataCount, False)
             Next
-            GroupBox_Index.Text = My.Resources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
+            GroupBox_Index.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & .SelectedItems.Count.ToString & "/" & .Items.Count.ToString & " ]"
         End With
         ListBox_LinkValue_SelectedIndexChanged(Nothing, Nothing)
     End Sub
@@ -385,7 +385,7 @@ Public Class frm_Memory
         ' The readings shown belonged to the old selection.
         ListBox_LinkValue.Items.Clear()
 
-        GroupBox_Index.Text = My.Resources.ReString_MemoryData & " [ 0/0 ]"
+        GroupBox_Index.Text = My.Resources.MyResources.ReString_MemoryData & " [ 0/0 ]"
 
         Sequence = 0
         With USBCtr
@@ -402,7 +402,7 @@ Public Class frm_Memory
                         ' hold the title count, e.g. "0007" gives 7. Anything not numeric makes
                         ' Integer.Parse throw.
                         MemTitleID = Integer.Parse(ResString.Substring(10, 4))
-                        GroupBox_Title.Text = My.Resources.ReString_MemoryTitle & " [ " & MemTitleID.ToString & " ]"
+                        GroupBox_Title.Text = My.Resources.MyResources.ReString_MemoryTitle & " [ " & MemTitleID.ToString & " ]"
                         '-------------------------------
                         ' タイトル取得処理
                         '-------------------------------
@@ -460,7 +460,7 @@ Public Class frm_Memory
                         ' gives 12.
                         LinkCount = Integer.Parse(ResString.Substring(17, 4))
 
-                        GroupBox_Index.Text = My.Resources.ReString_MemoryData & " [ 0/" & LinkCount.ToString & " ]"
+                        GroupBox_Index.Text = My.Resources.MyResources.ReString_MemoryData & " [ 0/" & LinkCount.ToString & " ]"
 
                         '-------------------------------
                         ' リンク取得処理
@@ -489,7 +489,7 @@ Public Class frm_Memory
                                     ' The reading number has three digits, followed by view angle
                                     ' "02" or "10", e.g. a 10° reading 7 gives "title_007_10" and
                                     ' then the view angle unit text.
-                                    OneColor = LinkTitle & "_" & OneHit.ToString("D3") & "_" & IIf(TcpValue.Angle = DEG_TYPE.DEG_2, "02", "10") & My.Resources.ReString_ViewAngle_Unit
+                                    OneColor = LinkTitle & "_" & OneHit.ToString("D3") & "_" & IIf(TcpValue.Angle = DEG_TYPE.DEG_2, "02", "10") & My.Resources.MyResources.ReString_ViewAngle_Unit
                                     ' Above 2300000 K no temperature is printed, and the CSV
                                     ' export uses the same cut-off.
                                     If (TcpValue.Tcp > 2300000.0F) Then
@@ -734,40 +734,40 @@ Public Class frm_Memory
             ' units set below.
             ExposureCtr = False
 
-            MeasureType = My.Resources.ReString_Exposure
-            MeasLxs = My.Resources.ReString_Unitlxs
-            MeasFCs = My.Resources.ReString_Unitfcs
+            MeasureType = My.Resources.MyResources.ReString_Exposure
+            MeasLxs = My.Resources.MyResources.ReString_Unitlxs
+            MeasFCs = My.Resources.MyResources.ReString_Unitfcs
 
             '計測日付追加
-            TextAll &= My.Resources.ReString_Date & Separator & Now.ToString & vbCrLf
-            TextAll &= My.Resources.ReString_MemoryTitleName & Separator & MonitorValue.Title & vbCrLf & vbCrLf
+            TextAll &= My.Resources.MyResources.ReString_Date & Separator & Now.ToString & vbCrLf
+            TextAll &= My.Resources.MyResources.ReString_MemoryTitleName & Separator & MonitorValue.Title & vbCrLf & vbCrLf
             '計測モード追加
-            TextAll &= My.Resources.ReString_MeasMode & Separator
+            TextAll &= My.Resources.MyResources.ReString_MeasMode & Separator
             Select Case MonitorValue.MeasMode
                 Case MEAS_MODE.MODE_AMBIENT
                     ExposureCtr = True
-                    TextAll &= My.Resources.ReString_MeasMode_Ambient & vbCrLf
-                    MeasureType = My.Resources.ReString_Illuminance
-                    MeasLxs = My.Resources.ReString_Unitlx
-                    MeasFCs = My.Resources.ReString_Unitfc
+                    TextAll &= My.Resources.MyResources.ReString_MeasMode_Ambient & vbCrLf
+                    MeasureType = My.Resources.MyResources.ReString_Illuminance
+                    MeasLxs = My.Resources.MyResources.ReString_Unitlx
+                    MeasFCs = My.Resources.MyResources.ReString_Unitfc
                 Case MEAS_MODE.MODE_CORDLESS
-                    TextAll &= My.Resources.ReString_MeasMode_Cordless & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_MeasMode_Cordless & vbCrLf
                 Case MEAS_MODE.MODE_CORDIN
-                    TextAll &= My.Resources.ReString_MeasMode_Cord & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_MeasMode_Cord & vbCrLf
                 Case MEAS_MODE.MODE_RADIO
-                    TextAll &= My.Resources.ReString_MeasMode_Radio & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_MeasMode_Radio & vbCrLf
             End Select
 
             If (ModelType <> MODEL_CODE.MODEL_C7000) Then
                 'デジタルフィルム追加
-                TextAll &= My.Resources.ReString_DegitalFilm & Separator
+                TextAll &= My.Resources.MyResources.ReString_DegitalFilm & Separator
                 Select Case MonitorValue.DegitalFilm
                     Case DIGITAL_FILM.DIGITAL
-                        TextAll &= My.Resources.ReString_Degital & vbCrLf
-                        TextAll &= My.Resources.ReString_CCT
+                        TextAll &= My.Resources.MyResources.ReString_Degital & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_CCT
                     Case DIGITAL_FILM.FILM
-                        TextAll &= My.Resources.ReString_Film & vbCrLf
-                        TextAll &= My.Resources.ReString_PCT
+                        TextAll &= My.Resources.MyResources.ReString_Film & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_PCT
                 End Select
 
                 If (IsAmbient_MonitorValue() = True) Then
@@ -775,7 +775,7 @@ Public Class frm_Memory
                 Else
                     TextAll &= " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0) & vbCrLf
                 End If
-                TextAll &= My.Resources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
                 ' With the light source setting disabled, only lux is written whatever IllumiUnit
                 ' says.
                 If (ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE) Then
@@ -820,70 +820,70 @@ Public Class frm_Memory
                 End If
                 Select Case MonitorValue.DegitalFilm
                     Case DIGITAL_FILM.DIGITAL
-                        TextAll &= My.Resources.ReString_TargetTcp
+                        TextAll &= My.Resources.MyResources.ReString_TargetTcp
                     Case DIGITAL_FILM.FILM
-                        TextAll &= My.Resources.ReString_TargetPCT
+                        TextAll &= My.Resources.MyResources.ReString_TargetPCT
                 End Select
                 ' Already in kelvin, since Get_MemoryValue multiplied it by 10.
                 TextAll &= " [K]" & Separator & MonitorValue.TargetColorTemperature.ToString & vbCrLf
                 Select Case MonitorValue.LBStep
                     Case WBAxis_LimitStep.LIMIT_5mK
                         ' Raw value with limits ±500.
-                        TextAll &= My.Resources.ReString_LBIndex & " [" & My.Resources.ReString_UnitMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value, -500, 500, 0) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value, -500, 500, 0) & vbCrLf
                     Case WBAxis_LimitStep.LIMIT_25mK
                         ' Divided by 10 with limits ±50, e.g. 120 becomes 12.
-                        TextAll &= My.Resources.ReString_LBIndex & " [" & My.Resources.ReString_UnitdaMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value / 10, -50, 50, 0) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitdaMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value / 10, -50, 50, 0) & vbCrLf
                     Case WBAxis_LimitStep.LIMIT_004Duv
-                        TextAll &= My.Resources.ReString_LBIndex & " [" & My.Resources.ReString_UnitdaMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value / 10, -50, 50, 1) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitdaMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value / 10, -50, 50, 1) & vbCrLf
                 End Select
                 ' German labels join with a hyphen and other cultures with a space.
                 If (IsCurrentCulture("de") = True) Then
-                    TextAll &= "LB-" & My.Resources.ReString_CameraFilter & Separator & MonitorValue.LB.CameraFilter & vbCrLf
-                    TextAll &= "LB-" & My.Resources.ReString_LightFilter & Separator & MonitorValue.LB.LightFilter & vbCrLf
+                    TextAll &= "LB-" & My.Resources.MyResources.ReString_CameraFilter & Separator & MonitorValue.LB.CameraFilter & vbCrLf
+                    TextAll &= "LB-" & My.Resources.MyResources.ReString_LightFilter & Separator & MonitorValue.LB.LightFilter & vbCrLf
                 Else
-                    TextAll &= "LB " & My.Resources.ReString_CameraFilter & Separator & MonitorValue.LB.CameraFilter & vbCrLf
-                    TextAll &= "LB " & My.Resources.ReString_LightFilter & Separator & MonitorValue.LB.LightFilter & vbCrLf
+                    TextAll &= "LB " & My.Resources.MyResources.ReString_CameraFilter & Separator & MonitorValue.LB.CameraFilter & vbCrLf
+                    TextAll &= "LB " & My.Resources.MyResources.ReString_LightFilter & Separator & MonitorValue.LB.LightFilter & vbCrLf
                 End If
                 ' The sign of CC becomes a suffix on the absolute value: negative gets "G",
                 ' positive "M" and zero none. Below -100 the text "Under" is written.
                 If (0 = MonitorValue.CC.Value) Then
-                    TextAll &= My.Resources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1) & vbCrLf
                 Else
                     If (0 > MonitorValue.CC.Value) Then
                         If (MonitorValue.CC.Value >= -100) Then
-                            TextAll &= My.Resources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G") & vbCrLf
+                            TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G") & vbCrLf
                         Else
-                            TextAll &= My.Resources.ReString_CCIndex & Separator & "Under" & vbCrLf
+                            TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & "Under" & vbCrLf
                         End If
                     Else
-                        TextAll &= My.Resources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M") & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M") & vbCrLf
                     End If
                 End If
 
                 If (IsCurrentCulture("de") = True) Then
-                    TextAll &= "CC-" & My.Resources.ReString_CameraFilter & Separator & MonitorValue.CC.CameraFilter & vbCrLf
-                    TextAll &= "CC-" & My.Resources.ReString_LightFilter & Separator & MonitorValue.CC.LightFilter & vbCrLf
+                    TextAll &= "CC-" & My.Resources.MyResources.ReString_CameraFilter & Separator & MonitorValue.CC.CameraFilter & vbCrLf
+                    TextAll &= "CC-" & My.Resources.MyResources.ReString_LightFilter & Separator & MonitorValue.CC.LightFilter & vbCrLf
                 Else
-                    TextAll &= "CC " & My.Resources.ReString_CameraFilter & Separator & MonitorValue.CC.CameraFilter & vbCrLf
-                    TextAll &= "CC " & My.Resources.ReString_LightFilter & Separator & MonitorValue.CC.LightFilter & vbCrLf
+                    TextAll &= "CC " & My.Resources.MyResources.ReString_CameraFilter & Separator & MonitorValue.CC.CameraFilter & vbCrLf
+                    TextAll &= "CC " & My.Resources.MyResources.ReString_LightFilter & Separator & MonitorValue.CC.LightFilter & vbCrLf
                 End If
 
             Else
-                TextAll &= My.Resources.ReString_ViewAngle & " [" & My.Resources.ReString_ViewAngle_Unit & "]" & Separator & IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10") & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_ViewAngle & " [" & My.Resources.MyResources.ReString_ViewAngle_Unit & "]" & Separator & IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10") & vbCrLf
                 ' Above 2300000 K the temperature, Δuv and all CRI rows are written as "---".
                 If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
                     TextAll &= " [K]" & Separator & "---" & vbCrLf
                 Else
                     If (IsAmbient_MonitorValue() = True) Then
-                        TextAll &= My.Resources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0) & vbCrLf
                     Else
-                        TextAll &= My.Resources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0) & vbCrLf
                     End If
                 End If
                 If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
-                    TextAll &= My.Resources.ReString_Deltauv & Separator & "---" & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & "---" & vbCrLf
                 Else
-                    TextAll &= My.Resources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
                 End If
                 If (ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE) Then
                     If (ExposureCtr = True) Then
@@ -922,72 +922,72 @@ Public Class frm_Memory
                 End If
 
                 '測定波長追加
-                TextAll &= My.Resources.ReString_PeakWaveLength & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_PeakWaveLength & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0) & vbCrLf
                 '各種色度値追加
                 If (MonitorValue.DegType = DEG_TYPE.DEG_2) Then
                     ' 2° readings use CIE1931 labels, while 10° readings write the same fields
                     ' under CIE1964 and 10° labels.
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " X" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " Y" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " Z" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1931x & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1931y & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1931z & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1976u & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1976v & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " X" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Y" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Z" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931x & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931y & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931z & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976u & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976v & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
                 Else
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " " & My.Resources.ReString_TristimulusX10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " " & My.Resources.ReString_TristimulusY10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_Tristimulus_Value & " " & My.Resources.ReString_TristimulusZ10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1964x10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1964y10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1964z10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1976u10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.ReString_CIE1976v10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusX10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusY10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusZ10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964x10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964y10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964z10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976u10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976v10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
                 End If
 
                 ' The range allows negative dominant wavelength values.
-                TextAll &= My.Resources.ReString_DWL & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.DWL, -780, 780, 0) & vbCrLf
-                TextAll &= My.Resources.ReString_pe & " [%]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.ExcitationPurity, 0, 100, 2) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_DWL & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.DWL, -780, 780, 0) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_pe & " [%]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.ExcitationPurity, 0, 100, 2) & vbCrLf
                 If (PPFD_Enable = True) Then
-                    TextAll &= My.Resources.ReString_PPFD & " [" & My.Resources.ReString_PPFD_Unit & "]" & Separator & StringConvert_forCSV(MonitorValue.PPFD, 0, 9999.9F, 1) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_PPFD & " [" & My.Resources.MyResources.ReString_PPFD_Unit & "]" & Separator & StringConvert_forCSV(MonitorValue.PPFD, 0, 9999.9F, 1) & vbCrLf
                 End If
             End If
 
             If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
-                TextAll &= My.Resources.ReString_CRI & " Ra" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R1" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R2" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R3" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R4" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R5" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R6" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R7" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R8" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R9" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R10" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R11" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R12" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R13" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R14" & Separator & "---" & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R15" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " Ra" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R1" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R2" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R3" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R4" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R5" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R6" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R7" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R8" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R9" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R10" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R11" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R12" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R13" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R14" & Separator & "---" & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R15" & Separator & "---" & vbCrLf
             Else
-                TextAll &= My.Resources.ReString_CRI & " Ra" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ra, -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R1" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(0), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R2" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(1), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R3" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(2), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R4" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(3), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R5" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(4), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R6" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(5), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R7" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(6), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R8" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(7), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R9" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(8), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R10" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(9), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R11" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(10), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R12" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(11), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R13" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(12), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R14" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(13), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.ReString_CRI & " R15" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(14), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " Ra" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ra, -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R1" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(0), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R2" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(1), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R3" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(2), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R4" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(3), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R5" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(4), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R6" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(5), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R7" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(6), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R8" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(7), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R9" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(8), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R10" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(9), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R11" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(10), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R12" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(11), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R13" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(12), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R14" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(13), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R15" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(14), -100, 100, 1) & vbCrLf
             End If
 
             TextAll &= vbCrLf
@@ -998,11 +998,11 @@ Public Class frm_Memory
                 ' rows at 1 nm. The limits span the full Double range, so every value is within
                 ' them.
                 For SpectralCount = 0 To 80
-                    TextAll &= My.Resources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.MyResources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
                 Next SpectralCount
                 TextAll &= vbCrLf
                 For SpectralCount = 0 To 400
-                    TextAll &= My.Resources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.MyResources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
                 Next SpectralCount
             End If
 

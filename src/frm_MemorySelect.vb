@@ -16,7 +16,7 @@ Public Class frm_MemorySelect
         Call ListBox_Title.Items.Clear()                                               'List清空
         Call ListBox_LinkValue.Items.Clear()                                           'List清空
 
-        Group_MemoryData.Text = My.Resources.ReString_MemoryData & " [ " & "0/0" & " ]"
+        Group_MemoryData.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & "0/0" & " ]"
 
         Index = 0
 
@@ -31,7 +31,7 @@ Public Class frm_MemorySelect
                     ' The title count is read as four digits at position 10. Integer.Parse throws
                     ' if those characters are not digits.
                     TitleCount = Integer.Parse(ResString.Substring(10, 4))
-                    Group_MemoryTitle.Text = My.Resources.ReString_MemoryTitle & " [ " & TitleCount.ToString & " ]"
+                    Group_MemoryTitle.Text = My.Resources.MyResources.ReString_MemoryTitle & " [ " & TitleCount.ToString & " ]"
 
                     If TitleCount > 0 Then
                         For TitleIndex = 1 To TitleCount
@@ -92,7 +92,7 @@ Public Class frm_MemorySelect
 
                     ' The reading list was cleared above, so SelectedIndex is -1 here and the
                     ' caption always shows "0/N".
-                    Group_MemoryData.Text = My.Resources.ReString_MemoryData & " [ " & IIf(ListBox_LinkValue.SelectedIndex = -1, "0", "1").ToString & "/" & SelectCount.ToString & " ]"
+                    Group_MemoryData.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & IIf(ListBox_LinkValue.SelectedIndex = -1, "0", "1").ToString & "/" & SelectCount.ToString & " ]"
 
                     If SelectCount > 0 Then
                         ProgressBar.Minimum = 0
@@ -105,7 +105,7 @@ Public Class frm_MemorySelect
                             Call Get_TcpValue(TitleNumber, LoadCount, MeasResult)
 
                             'Key取得
-                            Str = Key & "_" & LoadCount.ToString("D3") & "_" & CStr(IIf(MeasResult.Angle = DEG_TYPE.DEG_2, "02", "10")) & My.Resources.ReString_ViewAngle_Unit
+                            Str = Key & "_" & LoadCount.ToString("D3") & "_" & CStr(IIf(MeasResult.Angle = DEG_TYPE.DEG_2, "02", "10")) & My.Resources.MyResources.ReString_ViewAngle_Unit
 
                             ' Readings above this value are shown as "---K" rather than formatted.
                             ' Example item: "LAMP_003_02" + angle unit + "_---K".
@@ -163,7 +163,7 @@ Public Class frm_MemorySelect
 
             ' SelectedIndex is at least 0 inside this branch, so the caption always shows
             ' "1/Count".
-            Group_MemoryData.Text = My.Resources.ReString_MemoryData & " [ " & IIf(ListBox_LinkValue.SelectedIndex = -1, "0", "1").ToString & "/" & ListBox_LinkValue.Items.Count.ToString & " ]"
+            Group_MemoryData.Text = My.Resources.MyResources.ReString_MemoryData & " [ " & IIf(ListBox_LinkValue.SelectedIndex = -1, "0", "1").ToString & "/" & ListBox_LinkValue.Items.Count.ToString & " ]"
         End If
     End Sub
 

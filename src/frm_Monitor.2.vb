@@ -63,35 +63,35 @@ Partial Public Class frm_Monitor
     'サブタイトルの表示
     Chart_SpectralDistribution.Titles(0).Text = MonitorValue.Title
 
-    StatusLabel_SD_MeasMode.Text = My.Resources.ReString_MeasMode & " = "        'モードタイトルの作成
+    StatusLabel_SD_MeasMode.Text = My.Resources.MyResources.ReString_MeasMode & " = "        'モードタイトルの作成
 
     ' With no Case Else, an unknown mode leaves the label ending in " = ".
     Select Case (MonitorValue.MeasMode)                                 'モードの中身の作成
       Case MEAS_MODE.MODE_AMBIENT
-        StatusLabel_SD_MeasMode.Text += My.Resources.ReString_MeasMode_Ambient
+        StatusLabel_SD_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Ambient
       Case MEAS_MODE.MODE_CORDLESS
-        StatusLabel_SD_MeasMode.Text += My.Resources.ReString_MeasMode_Cordless
+        StatusLabel_SD_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cordless
       Case MEAS_MODE.MODE_CORDIN
-        StatusLabel_SD_MeasMode.Text += My.Resources.ReString_MeasMode_Cord
+        StatusLabel_SD_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cord
       Case MEAS_MODE.MODE_RADIO
-        StatusLabel_SD_MeasMode.Text += My.Resources.ReString_MeasMode_Radio
+        StatusLabel_SD_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Radio
     End Select
 
     'C700なら・・・・
     If ModelType <> MODEL_CODE.MODEL_C7000 Then
 
       'モードフィルムタイトルの作成
-      StatusLabel_SD_DegialFile.Text = My.Resources.ReString_DegitalFilm & " = "
+      StatusLabel_SD_DegialFile.Text = My.Resources.MyResources.ReString_DegitalFilm & " = "
 
       Select Case (MonitorValue.DegitalFilm)    'モードフィルムの中身の作成
         Case DIGITAL_FILM.DIGITAL
-          StatusLabel_SD_DegialFile.Text += My.Resources.ReString_Degital
+          StatusLabel_SD_DegialFile.Text += My.Resources.MyResources.ReString_Degital
           ' With no Case Else, an unknown DegitalFilm value leaves this label's existing text, and
           ' " = " plus the temperature is still appended below.
-          StatusLabel_SD_TCP.Text = My.Resources.ReString_CCT 'Tcpを表示するラベル
+          StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_CCT 'Tcpを表示するラベル
         Case DIGITAL_FILM.FILM
-          StatusLabel_SD_DegialFile.Text += My.Resources.ReString_Film
-          StatusLabel_SD_TCP.Text = My.Resources.ReString_PCT  'Tpcを表示するラベル
+          StatusLabel_SD_DegialFile.Text += My.Resources.MyResources.ReString_Film
+          StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_PCT  'Tpcを表示するラベル
       End Select
 
       If IsAmbient_MonitorValue() Then  'アンビエント時
@@ -110,18 +110,18 @@ Partial Public Class frm_Monitor
       If (2300000 < MonitorValue.ColorTemperature.Tcp) Then
         ' On C7000, a Tcp above 2300000 is shown as ---K before any ambient or flash limits are
         ' applied.
-        StatusLabel_SD_TCP.Text = My.Resources.ReString_Tcp & " = ---K"
+        StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_Tcp & " = ---K"
       ElseIf IsAmbient_MonitorValue() Then  'アンビエント時
-        StatusLabel_SD_TCP.Text = My.Resources.ReString_Tcp & " = " & StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
+        StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_Tcp & " = " & StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
       Else                              'アンビエント以外の時
-        StatusLabel_SD_TCP.Text = My.Resources.ReString_Tcp & " = " & StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
+        StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_Tcp & " = " & StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
       End If
 
     End If
 
     If ModelType = MODEL_CODE.MODEL_C7000 Then
       ' Peak wavelength is limited to 380..780 nm, the same span the six colour bands cover.
-      StatusLabel_SD_PeakWL.Text = My.Resources.ReString_PeakWaveLength & " = " & StringConvert(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0, "nm")
+      StatusLabel_SD_PeakWL.Text = My.Resources.MyResources.ReString_PeakWaveLength & " = " & StringConvert(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0, "nm")
     Else
       StatusLabel_SD_PeakWL.Visible = False
       ' When the peak label is hidden, the Tcp label is widened by 100 pixels.
@@ -193,16 +193,16 @@ Partial Public Class frm_Monitor
     'Y単位名と単位値
     Select Case (MonitorValue.YAxis)
       Case 0, 1
-        unit_name = My.Resources.ReString_AbsolutelyIntensity
+        unit_name = My.Resources.MyResources.ReString_AbsolutelyIntensity
         unit_val = 1
       Case 2, 3
-        unit_name = My.Resources.ReString_AbsolutelyIntensity_u
+        unit_name = My.Resources.MyResources.ReString_AbsolutelyIntensity_u
         unit_val = 1000000
       Case 4, 5, 6, 7, 8, 9, 10
-        unit_name = My.Resources.ReString_AbsolutelyIntensity_m
+        unit_name = My.Resources.MyResources.ReString_AbsolutelyIntensity_m
         unit_val = 1000
       Case 11, 12, 13, 14, 15, 16, 17
-        unit_name = My.Resources.ReString_AbsolutelyIntensity
+        unit_name = My.Resources.MyResources.ReString_AbsolutelyIntensity
         unit_val = 1
     End Select
 
@@ -210,7 +210,7 @@ Partial Public Class frm_Monitor
     If (0 = MonitorValue.YAxis) Then        '相対値エネルギーなら・・・
       ' YAxis 0 plots RelativeIntensity unscaled. Every other YAxis plots Spectrum_1nmStep
       ' multiplied by unit_val.
-      Chart_SpectralDistribution.ChartAreas(0).AxisY.Title = My.Resources.ReString_ReletiveIntensity
+      Chart_SpectralDistribution.ChartAreas(0).AxisY.Title = My.Resources.MyResources.ReString_ReletiveIntensity
 
       '相対値グラフの表示
       For i = 0 To MonitorValue.RelativeIntensity.ValueCount - 1
@@ -275,7 +275,7 @@ Partial Public Class frm_Monitor
 
 
     'スペクトルの単位設定
-    Chart_SpectralDistribution.ChartAreas(0).AxisX.Title = My.Resources.ReString_WaveLength
+    Chart_SpectralDistribution.ChartAreas(0).AxisX.Title = My.Resources.MyResources.ReString_WaveLength
 
     Chart_SpectralDistribution.ChartAreas(0).AxisY.Minimum = 0     ' 値は0固定	2014/03/28 Y範囲が変わるも　
 

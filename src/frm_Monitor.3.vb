@@ -16,30 +16,30 @@ Partial Public Class frm_Monitor
         Chart_ColourRendering.Titles.Item(0).Text = MonitorValue.Title
 
         '■■■ ATプリント ■■■
-        StatusLabel_CR_MeasMode.Text = My.Resources.ReString_MeasMode + " = "
+        StatusLabel_CR_MeasMode.Text = My.Resources.MyResources.ReString_MeasMode + " = "
         Select Case MonitorValue.MeasMode
             Case MEAS_MODE.MODE_AMBIENT
-                StatusLabel_CR_MeasMode.Text += My.Resources.ReString_MeasMode_Ambient
+                StatusLabel_CR_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Ambient
             Case MEAS_MODE.MODE_CORDLESS
-                StatusLabel_CR_MeasMode.Text += My.Resources.ReString_MeasMode_Cordless
+                StatusLabel_CR_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cordless
             Case MEAS_MODE.MODE_CORDIN
-                StatusLabel_CR_MeasMode.Text += My.Resources.ReString_MeasMode_Cord
+                StatusLabel_CR_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cord
             Case MEAS_MODE.MODE_RADIO
-                StatusLabel_CR_MeasMode.Text += My.Resources.ReString_MeasMode_Radio
+                StatusLabel_CR_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Radio
         End Select
 
         ' Models other than C7000 show the digital/film setting and label the temperature as CCT
         ' for digital or PCT for film. The C7000 uses the plain Tcp label, checks the "---" case
         ' and hides the digital/film label.
         If ModelType <> MODEL_CODE.MODEL_C7000 Then
-            StatusLabel_CR_DegitalFilm.Text = My.Resources.ReString_DegitalFilm + " = "
+            StatusLabel_CR_DegitalFilm.Text = My.Resources.MyResources.ReString_DegitalFilm + " = "
             Select Case MonitorValue.DegitalFilm
                 Case DIGITAL_FILM.DIGITAL
-                    StatusLabel_CR_DegitalFilm.Text += My.Resources.ReString_Degital
-                    StatusLabel_CR_Tcp.Text = My.Resources.ReString_CCT
+                    StatusLabel_CR_DegitalFilm.Text += My.Resources.MyResources.ReString_Degital
+                    StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_CCT
                 Case DIGITAL_FILM.FILM
-                    StatusLabel_CR_DegitalFilm.Text += My.Resources.ReString_Film
-                    StatusLabel_CR_Tcp.Text = My.Resources.ReString_PCT
+                    StatusLabel_CR_DegitalFilm.Text += My.Resources.MyResources.ReString_Film
+                    StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_PCT
             End Select
             ' The display limits passed for the temperature depend on whether the reading is
             ' ambient or flash.
@@ -50,11 +50,11 @@ Partial Public Class frm_Monitor
             End If
         Else
             If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
-                StatusLabel_CR_Tcp.Text = My.Resources.ReString_Tcp + " = " + "---K"
+                StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + "---K"
             ElseIf IsAmbient_MonitorValue() Then
-                StatusLabel_CR_Tcp.Text = My.Resources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
+                StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
             Else
-                StatusLabel_CR_Tcp.Text = My.Resources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
+                StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
             End If
             StatusLabel_CR_DegitalFilm.Visible = False
         End If
@@ -115,25 +115,25 @@ Partial Public Class frm_Monitor
 
         '■■■ ステータスラベルの整形 ■■■
         If ModelType <> MODEL_CODE.MODEL_C7000 Then
-            StatusLabel_WB_MeasMode.Text = My.Resources.ReString_MeasMode + " = "
+            StatusLabel_WB_MeasMode.Text = My.Resources.MyResources.ReString_MeasMode + " = "
             Select Case MonitorValue.MeasMode
                 Case MEAS_MODE.MODE_AMBIENT
-                    StatusLabel_WB_MeasMode.Text += My.Resources.ReString_MeasMode_Ambient
+                    StatusLabel_WB_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Ambient
                 Case MEAS_MODE.MODE_CORDLESS
-                    StatusLabel_WB_MeasMode.Text += My.Resources.ReString_MeasMode_Cordless
+                    StatusLabel_WB_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cordless
                 Case MEAS_MODE.MODE_CORDIN
-                    StatusLabel_WB_MeasMode.Text += My.Resources.ReString_MeasMode_Cord
+                    StatusLabel_WB_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cord
                 Case MEAS_MODE.MODE_RADIO
-                    StatusLabel_WB_MeasMode.Text += My.Resources.ReString_MeasMode_Radio
+                    StatusLabel_WB_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Radio
             End Select
-            StatusLabel_WB_DegitalFilm.Text = My.Resources.ReString_DegitalFilm + " = "
+            StatusLabel_WB_DegitalFilm.Text = My.Resources.MyResources.ReString_DegitalFilm + " = "
             Select Case MonitorValue.DegitalFilm
                 Case DIGITAL_FILM.DIGITAL
-                    StatusLabel_WB_DegitalFilm.Text += My.Resources.ReString_Degital
-                    StatusLabel_WB_Tcp.Text = My.Resources.ReString_CCT
+                    StatusLabel_WB_DegitalFilm.Text += My.Resources.MyResources.ReString_Degital
+                    StatusLabel_WB_Tcp.Text = My.Resources.MyResources.ReString_CCT
                 Case DIGITAL_FILM.FILM
-                    StatusLabel_WB_DegitalFilm.Text += My.Resources.ReString_Film
-                    StatusLabel_WB_Tcp.Text = My.Resources.ReString_PCT
+                    StatusLabel_WB_DegitalFilm.Text += My.Resources.MyResources.ReString_Film
+                    StatusLabel_WB_Tcp.Text = My.Resources.MyResources.ReString_PCT
             End Select
             If IsAmbient_MonitorValue() Then
                 StatusLabel_WB_Tcp.Text += " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
@@ -148,38 +148,38 @@ Partial Public Class frm_Monitor
         '■■■ ホワイトバランス ステータスバーの整形 ■■■
         Select Case MonitorValue.DegitalFilm
             Case DIGITAL_FILM.DIGITAL
-                StatusLabel_WB_TergetTcp.Text = My.Resources.ReString_TargetTcp
+                StatusLabel_WB_TergetTcp.Text = My.Resources.MyResources.ReString_TargetTcp
             Case DIGITAL_FILM.FILM
-                StatusLabel_WB_TergetTcp.Text = My.Resources.ReString_TargetPCT
+                StatusLabel_WB_TergetTcp.Text = My.Resources.MyResources.ReString_TargetPCT
         End Select
         StatusLabel_WB_TergetTcp.Text += " = " + MonitorValue.TargetColorTemperature.ToString("F0") + "K"
 
         Select Case MonitorValue.LBStep
             Case 0
-                StatusLabel_WB_LB.Text = My.Resources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value, -500, 500, 0, My.Resources.ReString_UnitMK)
+                StatusLabel_WB_LB.Text = My.Resources.MyResources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value, -500, 500, 0, My.Resources.MyResources.ReString_UnitMK)
             Case 1
                 ' Steps 1 and 2 show LB in tens, with step 1 using no decimals and step 2 using
                 ' one. For example, an LB of 125 becomes 12.5 in both.
-                StatusLabel_WB_LB.Text = My.Resources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value / 10, -50, 50, 0, My.Resources.ReString_UnitdaMK)
+                StatusLabel_WB_LB.Text = My.Resources.MyResources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value / 10, -50, 50, 0, My.Resources.MyResources.ReString_UnitdaMK)
             Case 2
-                StatusLabel_WB_LB.Text = My.Resources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value / 10, -50, 50, 1, My.Resources.ReString_UnitdaMK)
+                StatusLabel_WB_LB.Text = My.Resources.MyResources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value / 10, -50, 50, 1, My.Resources.MyResources.ReString_UnitdaMK)
         End Select
 
 
         ' A zero CC gets no G/M suffix. A negative CC shows its magnitude with G, and a positive
         ' CC shows it with M.
         If MonitorValue.CC.Value = 0 Then
-            StatusLabel_WB_CC.Text = My.Resources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "")
+            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "")
         ElseIf MonitorValue.CC.Value < 0 Then
             ' A negative CC is formatted only down to -100. Anything lower is printed as "Under"
             ' instead of a number.
             If MonitorValue.CC.Value >= -100 Then
-                StatusLabel_WB_CC.Text = My.Resources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G")
+                StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G")
             Else
-                StatusLabel_WB_CC.Text = My.Resources.ReString_CCIndex + " = " + "Under"
+                StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + "Under"
             End If
         Else
-            StatusLabel_WB_CC.Text = My.Resources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M")
+            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M")
         End If
 
 
@@ -264,26 +264,26 @@ Partial Public Class frm_Monitor
 
 
         '■■■ ステータスラベルの整形 ■■■
-        StatusLabel_1931_MeasMode.Text = My.Resources.ReString_MeasMode + " = "
+        StatusLabel_1931_MeasMode.Text = My.Resources.MyResources.ReString_MeasMode + " = "
         Select Case MonitorValue.MeasMode
             Case MEAS_MODE.MODE_AMBIENT
-                StatusLabel_1931_MeasMode.Text += My.Resources.ReString_MeasMode_Ambient
+                StatusLabel_1931_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Ambient
             Case MEAS_MODE.MODE_CORDLESS
-                StatusLabel_1931_MeasMode.Text += My.Resources.ReString_MeasMode_Cordless
+                StatusLabel_1931_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cordless
             Case MEAS_MODE.MODE_CORDIN
-                StatusLabel_1931_MeasMode.Text += My.Resources.ReString_MeasMode_Cord
+                StatusLabel_1931_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Cord
             Case MEAS_MODE.MODE_RADIO
-                StatusLabel_1931_MeasMode.Text += My.Resources.ReString_MeasMode_Radio
+                StatusLabel_1931_MeasMode.Text += My.Resources.MyResources.ReString_MeasMode_Radio
         End Select
         ' The same "---" cutoff as on the colour-rendering tab is applied to the temperature label
         ' here.
         If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
-            StatusLabel_1931_Tcp.Text = My.Resources.ReString_Tcp + " = " + "---K"
+            StatusLabel_1931_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + "---K"
         Else
             If IsAmbient_MonitorValue() Then
-                StatusLabel_1931_Tcp.Text = My.Resources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
+                StatusLabel_1931_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
             Else
-                StatusLabel_1931_Tcp.Text = My.Resources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
+                StatusLabel_1931_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
             End If
         End If
 
@@ -292,26 +292,26 @@ Partial Public Class frm_Monitor
         If MonitorValue.DegType = DEG_TYPE.DEG_2 Then
             'x-y（CIE1931）
             CIE1931chart.ChartAreas(0).BackImage = ImageTempPath + "\Cdi00.ski"
-            CIE1931chart.ChartAreas(0).AxisX.Title = My.Resources.ReString_CIE1931xx
-            CIE1931chart.ChartAreas(0).AxisY.Title = My.Resources.ReString_CIE1931yy
+            CIE1931chart.ChartAreas(0).AxisX.Title = My.Resources.MyResources.ReString_CIE1931xx
+            CIE1931chart.ChartAreas(0).AxisY.Title = My.Resources.MyResources.ReString_CIE1931yy
 
-            StatusLabel_1931_x.Text = My.Resources.ReString_CIE1931xx + " = "
-            StatusLabel_1931_y.Text = My.Resources.ReString_CIE1931yy + " = "
+            StatusLabel_1931_x.Text = My.Resources.MyResources.ReString_CIE1931xx + " = "
+            StatusLabel_1931_y.Text = My.Resources.MyResources.ReString_CIE1931yy + " = "
 
-            CIE1931chart.Titles.Item(1).Text = My.Resources.ReString_GraphCIE1931
+            CIE1931chart.Titles.Item(1).Text = My.Resources.MyResources.ReString_GraphCIE1931
             ' Renames the third tab, so the TabControl needs at least three pages.
-            Me.TabControl1.TabPages(2).Text = My.Resources.ReString_GraphCIE1931
+            Me.TabControl1.TabPages(2).Text = My.Resources.MyResources.ReString_GraphCIE1931
         Else
             'x-y（CIE1964）
             CIE1931chart.ChartAreas(0).BackImage = ImageTempPath + "\Cdi01.ski"
-            CIE1931chart.ChartAreas(0).AxisX.Title = My.Resources.ReString_CIE1964xx10deg
-            CIE1931chart.ChartAreas(0).AxisY.Title = My.Resources.ReString_CIE1964yy10deg
+            CIE1931chart.ChartAreas(0).AxisX.Title = My.Resources.MyResources.ReString_CIE1964xx10deg
+            CIE1931chart.ChartAreas(0).AxisY.Title = My.Resources.MyResources.ReString_CIE1964yy10deg
 
-            StatusLabel_1931_x.Text = My.Resources.ReString_CIE1964xx10deg + " = "
-            StatusLabel_1931_y.Text = My.Resources.ReString_CIE1964yy10deg + " = "
+            StatusLabel_1931_x.Text = My.Resources.MyResources.ReString_CIE1964xx10deg + " = "
+            StatusLabel_1931_y.Text = My.Resources.MyResources.ReString_CIE1964yy10deg + " = "
 
-            CIE1931chart.Titles.Item(1).Text = My.Resources.ReString_GraphCIE1964
-            Me.TabControl1.TabPages(2).Text = My.Resources.ReString_GraphCIE1964
+            CIE1931chart.Titles.Item(1).Text = My.Resources.MyResources.ReString_GraphCIE1964
+            Me.TabControl1.TabPages(2).Text = My.Resources.MyResources.ReString_GraphCIE1964
         End If
 
         ' x and y are formatted within 0 to 1 with four decimals.

@@ -1,5 +1,5 @@
 Imports System.Math
-Imports C700_Utility.My.Resources
+Imports C700_Utility.My.Resources.MyResources
 
 Partial Public Class frm_Monitor
     Inherits System.Windows.Forms.Form

@@ -20,9 +20,9 @@ Partial Public Class frm_Monitor
         ' Defaults are the exposure strings. They are swapped for the illuminance strings only in
         ' ambient mode, so every other mode labels the reading as exposure.
         Dim blnAmbient As Boolean = False
-        Dim ReString_Illuminance As String = My.Resources.ReString_Exposure
-        Dim ReString_Unitlx As String = My.Resources.ReString_Unitlxs
-        Dim ReString_Unitfc As String = My.Resources.ReString_Unitfcs
+        Dim ReString_Illuminance As String = My.Resources.MyResources.ReString_Exposure
+        Dim ReString_Unitlx As String = My.Resources.MyResources.ReString_Unitlxs
+        Dim ReString_Unitfc As String = My.Resources.MyResources.ReString_Unitfcs
 
         ' Title
         Me.Label_C7000Title.Text = MonitorValue.Title
@@ -30,50 +30,50 @@ Partial Public Class frm_Monitor
 
         ' The mode name is appended below. If MeasMode matches none of the cases, the label ends
         ' at " = ".
-        Me.StatusLabel_C7000Text_MeasMode.Text = My.Resources.ReString_MeasMode & " = "
+        Me.StatusLabel_C7000Text_MeasMode.Text = My.Resources.MyResources.ReString_MeasMode & " = "
 
         Select Case MonitorValue.MeasMode
             Case MEAS_MODE.MODE_AMBIENT
                 blnAmbient = True
-                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.ReString_MeasMode_Ambient
+                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.MyResources.ReString_MeasMode_Ambient
 
-                ReString_Illuminance = My.Resources.ReString_Illuminance
-                ReString_Unitlx = My.Resources.ReString_Unitlx
-                ReString_Unitfc = My.Resources.ReString_Unitfc
+                ReString_Illuminance = My.Resources.MyResources.ReString_Illuminance
+                ReString_Unitlx = My.Resources.MyResources.ReString_Unitlx
+                ReString_Unitfc = My.Resources.MyResources.ReString_Unitfc
             Case MEAS_MODE.MODE_CORDLESS
-                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.ReString_MeasMode_Cordless
+                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.MyResources.ReString_MeasMode_Cordless
             Case MEAS_MODE.MODE_CORDIN
-                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.ReString_MeasMode_Cord
+                Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.MyResources.ReString_MeasMode_Cord
         End Select
 
         'View Angle
 
-        Me.Label_C7000Angle.Text = My.Resources.ReString_ViewAngle & " = " & _
-            CStr(CSng(IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10"))) & My.Resources.ReString_ViewAngle_Unit
+        Me.Label_C7000Angle.Text = My.Resources.MyResources.ReString_ViewAngle & " = " & _
+            CStr(CSng(IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10"))) & My.Resources.MyResources.ReString_ViewAngle_Unit
 
         ' Color Temperature
         If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
             ' A Tcp above 2,300,000 K is shown as "---". The same test blanks Delta uv and every
             ' rendering index below.
-            Me.Label_C7000Tcp.Text = My.Resources.ReString_Tcp & " = ---K"
+            Me.Label_C7000Tcp.Text = My.Resources.MyResources.ReString_Tcp & " = ---K"
         Else
             ' The CCT display limits depend on IsAmbient_MonitorValue, which is a separate check
             ' from blnAmbient set above.
             If IsAmbient_MonitorValue() Then
-                Me.Label_C7000Tcp.Text = My.Resources.ReString_Tcp & " = " & _
+                Me.Label_C7000Tcp.Text = My.Resources.MyResources.ReString_Tcp & " = " & _
                     StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
             Else
-                Me.Label_C7000Tcp.Text = My.Resources.ReString_Tcp & " = " & _
+                Me.Label_C7000Tcp.Text = My.Resources.MyResources.ReString_Tcp & " = " & _
                     StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
             End If
         End If
 
         ' Delta uv
         If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
-            Me.Label_C7000Duv.Text = My.Resources.ReString_Deltauv & " = ---"
+            Me.Label_C7000Duv.Text = My.Resources.MyResources.ReString_Deltauv & " = ---"
         Else
             ' Delta uv is shown to 4 decimals within -0.1 to 0.1.
-            Me.Label_C7000Duv.Text = My.Resources.ReString_Deltauv & " = " & _
+            Me.Label_C7000Duv.Text = My.Resources.MyResources.ReString_Deltauv & " = " & _
                 StringConvert(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4, "")
         End If
 
@@ -144,12 +144,12 @@ Partial Public Class frm_Monitor
         End If
 
         'Wavelenght
-        Me.Label_C7000Peak.Text = My.Resources.ReString_PeakWaveLength & " = " & _
+        Me.Label_C7000Peak.Text = My.Resources.MyResources.ReString_PeakWaveLength & " = " & _
             StringConvert(MonitorValue.PeakWaveLength.Wavelength, 380.0, 780.0, 0, "nm")
 
 
         ' Tristimulus Value
-        Me.Label_C7000_TristimulusVal.Text = My.Resources.ReString_Tristimulus_Value
+        Me.Label_C7000_TristimulusVal.Text = My.Resources.MyResources.ReString_Tristimulus_Value
         ' The 2° and 10° observers differ only in the label resources. The values come from the
         ' same fields in both cases, including CIE1931Axis for the CIE 1964 coordinates.
         If MonitorValue.DegType = DEG_TYPE.DEG_2 Then
@@ -157,45 +157,45 @@ Partial Public Class frm_Monitor
             Me.Label_C7000Y.Text = "Y = " & StringConvert(MonitorValue.Tristimulus.Y_Value, 0.0, 1000000.0, 4, "")
             Me.Label_C7000Z.Text = "Z = " & StringConvert(MonitorValue.Tristimulus.Z_Value, 0.0, 1000000.0, 4, "")
 
-            Me.Label_C7000_CIE1931.Text = My.Resources.ReString_GraphCIE1931
+            Me.Label_C7000_CIE1931.Text = My.Resources.MyResources.ReString_GraphCIE1931
             ' Chromaticity coordinates are shown to 4 decimals within 0 to 1.
-            Me.Label_C7000sx.Text = My.Resources.ReString_CIE1931xx & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sy.Text = My.Resources.ReString_CIE1931yy & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sz.Text = My.Resources.ReString_CIE1931zz & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1931xx & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1931yy & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1931zz & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
 
-            Me.Label_C7000_CIE1976.Text = My.Resources.ReString_CIE1976
-            Me.Label_C7000ud.Text = My.Resources.ReString_CIE1976uu & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000vd.Text = My.Resources.ReString_CIE1976vv & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000_CIE1976.Text = My.Resources.MyResources.ReString_CIE1976
+            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
         Else
 
-            Me.Label_C7000X.Text = My.Resources.ReString_TristimulusX10deg & " = " & StringConvert(MonitorValue.Tristimulus.X_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Y.Text = My.Resources.ReString_TristimulusY10deg & " = " & StringConvert(MonitorValue.Tristimulus.Y_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Z.Text = My.Resources.ReString_TristimulusZ10deg & " = " & StringConvert(MonitorValue.Tristimulus.Z_Value, 0.0, 1000000.0, 4, "")
+            Me.Label_C7000X.Text = My.Resources.MyResources.ReString_TristimulusX10deg & " = " & StringConvert(MonitorValue.Tristimulus.X_Value, 0.0, 1000000.0, 4, "")
+            Me.Label_C7000Y.Text = My.Resources.MyResources.ReString_TristimulusY10deg & " = " & StringConvert(MonitorValue.Tristimulus.Y_Value, 0.0, 1000000.0, 4, "")
+            Me.Label_C7000Z.Text = My.Resources.MyResources.ReString_TristimulusZ10deg & " = " & StringConvert(MonitorValue.Tristimulus.Z_Value, 0.0, 1000000.0, 4, "")
 
             ' CIE1931 x&y&z
-            Me.Label_C7000_CIE1931.Text = My.Resources.ReString_GraphCIE1964
+            Me.Label_C7000_CIE1931.Text = My.Resources.MyResources.ReString_GraphCIE1964
             ' The CIE1931Axis fields carry the 10° coordinates here; only the labels change to CIE
             ' 1964.
-            Me.Label_C7000sx.Text = My.Resources.ReString_CIE1964xx10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sy.Text = My.Resources.ReString_CIE1964yy10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sz.Text = My.Resources.ReString_CIE1964zz10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1964xx10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1964yy10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1964zz10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
 
             ' CIE1976 us&vs
-            Me.Label_C7000_CIE1976.Text = My.Resources.ReString_CIE1976
-            Me.Label_C7000ud.Text = My.Resources.ReString_CIE1976uu10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000vd.Text = My.Resources.ReString_CIE1976vv10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000_CIE1976.Text = My.Resources.MyResources.ReString_CIE1976
+            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
         End If
 
         ' DWL
-        Me.Label_C7000rd.Text = My.Resources.ReString_DWL & " = " & _
+        Me.Label_C7000rd.Text = My.Resources.MyResources.ReString_DWL & " = " & _
             StringConvert(MonitorValue.DominantWaveLength.DWL, -780.0, 780.0, 0, "nm")
 
         ' Excitation Purity
-        Me.Label_C7000pe.Text = My.Resources.ReString_pe & " = " & _
+        Me.Label_C7000pe.Text = My.Resources.MyResources.ReString_pe & " = " & _
             StringConvert(MonitorValue.DominantWaveLength.ExcitationPurity, 0.0F, 100.0F, 2, "%")
 
         ' CRI
-        Me.Label_C7000_CRI.Text = My.Resources.ReString_CRI
+        Me.Label_C7000_CRI.Text = My.Resources.MyResources.ReString_CRI
 
         If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
             Me.Label_C7000Ra.Text = "Ra = ---"
@@ -239,8 +239,8 @@ Partial Public Class frm_Monitor
         Me.Label_C7000PPFD.Visible = PPFD_Enable
         ' The text is filled in even when the label is hidden, so it is already correct if
         ' PPFD_Enable turns on.
-        Me.Label_C7000PPFD.Text = My.Resources.ReString_PPFD & " = " & _
-            StringConvert(MonitorValue.PPFD, 0.0, 9999.9F, 1, My.Resources.ReString_PPFD_Unit)
+        Me.Label_C7000PPFD.Text = My.Resources.MyResources.ReString_PPFD & " = " & _
+            StringConvert(MonitorValue.PPFD, 0.0, 9999.9F, 1, My.Resources.MyResources.ReString_PPFD_Unit)
 
     End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class frm_Monitor
             System.IO.Directory.CreateDirectory(SavePass)
         End If
 
-        dlg_SaveAs.Title = My.Resources.ReString_SaveAs
+        dlg_SaveAs.Title = My.Resources.MyResources.ReString_SaveAs
         ' Save Folder
         dlg_SaveAs.InitialDirectory = SavePass
         dlg_SaveAs.FileName = "untitle" & ".jpg"

@@ -165,17 +165,17 @@ Partial Public Class frm_Setting
                     ' PresetSelected_C700(0).
                     If Not ModelType = MODEL_CODE.MODEL_C7000 Then
                         Combo_PresetSelectDigi_C700.Items.Clear()
-                        Combo_PresetSelectDigi_C700.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                        Combo_PresetSelectDigi_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
                         Combo_PresetSelectDigi_C700.SelectedIndex = PresetSelected_C700(0)
                     Else
                         Combo_PresetSelect2deg_C7000.Items.Clear()
-                        Combo_PresetSelect2deg_C7000.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                        Combo_PresetSelect2deg_C7000.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
                         Combo_PresetSelect2deg_C7000.SelectedIndex = PresetSelected_C700(0)
                     End If
 
                     PresetSelected_C700(1) = 0
                     Combo_PresetSelectFilm_C700.Items.Clear()
-                    Combo_PresetSelectFilm_C700.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                    Combo_PresetSelectFilm_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
                     Combo_PresetSelectFilm_C700.SelectedIndex = PresetSelected_C700(1)
 
                 Case 6
@@ -227,7 +227,7 @@ Partial Public Class frm_Setting
                         Case 2
                             ''EEPROMプリセットメモリー情報取得(0, 1-19)
                             Combo_PresetSelectDigi_C700.Items.Clear()
-                            Combo_PresetSelectDigi_C700.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                            Combo_PresetSelectDigi_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
                             For lcnt = 1 To 19
                                 ' The slot is written with two digits, e.g. slot 5 sends
                                 ' "EPr,0,05,0".
@@ -277,7 +277,7 @@ Partial Public Class frm_Setting
                         Case 5
                             ''EEPROMプリセットメモリー情報取得(1, 1-19)
                             Combo_PresetSelectFilm_C700.Items.Clear()
-                            Combo_PresetSelectFilm_C700.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                            Combo_PresetSelectFilm_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
                             For lcnt = 1 To 19
                                 lres = .CommandCtr_String("EPr,1," & lcnt.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                                 If lres = 0 Then

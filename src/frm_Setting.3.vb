@@ -21,8 +21,8 @@ Partial Public Class frm_Setting
         Dim com_seq As Long = 0
         Dim AutoGainMode As Boolean
 
-        Label_Ctr.Text = My.Resources.ReString_RadioType_1
-        Label_Std.Text = My.Resources.ReString_RadioType_2
+        Label_Ctr.Text = My.Resources.MyResources.ReString_RadioType_1
+        Label_Std.Text = My.Resources.MyResources.ReString_RadioType_2
 
         If (ModelType = mdl_Global.MODEL_CODE.MODEL_C700R) Then
 
@@ -55,11 +55,11 @@ Partial Public Class frm_Setting
                             If DestinationCountry = DESTINATION_COUNTRY.COUNTRY_USA Or _
                                     DestinationCountry = DESTINATION_COUNTRY.COUNTRY_JAPAN Then
                                 For step_comb = 1 To 20
-                                    Combo_CtrChannel.Items.Add(My.Resources.ReString_Channel & " " & step_comb.ToString("D2"))
+                                    Combo_CtrChannel.Items.Add(My.Resources.MyResources.ReString_Channel & " " & step_comb.ToString("D2"))
                                 Next
                             Else
                                 For step_comb = 1 To 3
-                                    Combo_CtrChannel.Items.Add(My.Resources.ReString_Channel & " " & step_comb.ToString("D2"))
+                                    Combo_CtrChannel.Items.Add(My.Resources.MyResources.ReString_Channel & " " & step_comb.ToString("D2"))
                                 Next
                             End If
                             'ゾーン設定
@@ -81,7 +81,7 @@ Partial Public Class frm_Setting
                             'STD チャンネル数は32固定
                             Combo_StdChannel.Items.Clear()
                             For step_comb = 1 To 32
-                                Combo_StdChannel.Items.Add(My.Resources.ReString_Channel & " " & step_comb.ToString("D2"))
+                                Combo_StdChannel.Items.Add(My.Resources.MyResources.ReString_Channel & " " & step_comb.ToString("D2"))
                             Next
 
                             ' The Std channel is set before its zones on purpose. Assigning
@@ -222,7 +222,7 @@ Partial Public Class frm_Setting
 
                             '読み込み項目クリア
                             Combo_PresetSelect2deg_C7000.Items.Clear()
-                            Combo_PresetSelect2deg_C7000.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                            Combo_PresetSelect2deg_C7000.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
                             '2°モードプリセットタイトル取得 USBコマンド-EPr,0,xx,0(0:1:,0)は eCommand=CMD_NORMAL
                             For step_comb = 1 To 5
@@ -275,7 +275,7 @@ Partial Public Class frm_Setting
                         Case 3
                             '読み込み項目クリア
                             Combo_PresetSelect10deg_C7000.Items.Clear()
-                            Combo_PresetSelect10deg_C7000.Items.Add(My.Resources.ReString_PresetNoneSelect)
+                            Combo_PresetSelect10deg_C7000.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
                             '10°モードプリセットタイトル取得 USBコマンド-EPr,1,xx,0(0:1:,0)は eCommand=CMD_NORMAL
                             For step_comb = 1 To 5

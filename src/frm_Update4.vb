@@ -63,8 +63,8 @@ Public Class frm_Update4
                 Directory.CreateDirectory(UpdateTempPath)
             End If
 
-            Label_Title1.Text = My.Resources.ReString_UpdateLabel1
-            Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+            Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
+            Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
 
             Me.Show()
             Me.Activate()
@@ -106,7 +106,7 @@ Public Class frm_Update4
             End Try
 
         Else
-            Me.Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg19
+            Me.Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg19
         End If
 
         Button_OK.Enabled = True
@@ -117,7 +117,7 @@ Public Class frm_Update4
         Dim ret As Boolean = True
 
         '**ＦＷダウンロード要求
-        With UpdateInfor(UPDATE_TYPE.UPDATE_FW)
+        With UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE)
 
             If .UpdateReq = UPDATE_INF.UPDATE_TRUE Then
 
@@ -128,13 +128,13 @@ Public Class frm_Update4
                 Button_Cancel.Enabled = True
                 Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
                 Label_SetCount.Text = Progress_Update.Value.ToString & "%"
-                Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg4
-                Label_Title1.Text = My.Resources.ReString_UpdateLabel1
+                Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg4
+                Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
 
                 If Copy_SaverFile(.UpdateFileName, .CopyFileName, .FileSize) = True Then
 
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg8
-                    Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg8
+                    Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
                     Progress_Update.Value = 0
 
                     Button_Cancel.Enabled = False
@@ -166,7 +166,7 @@ Public Class frm_Update4
 
                     ret = FunctionRet
                 Else
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg14
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg14
                     ret = False
                 End If
 
@@ -183,7 +183,7 @@ Public Class frm_Update4
             '******************************
             '**VERSIONマニュアルダウンロード要求
             '******************************
-            With UpdateInfor(UPDATE_TYPE.UPDATE_MANUALFILE)
+            With UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL)
                 If .UpdateReq = UPDATE_INF.UPDATE_TRUE Then
 
                     Progress_FileGet.Value = 0
@@ -193,15 +193,15 @@ Public Class frm_Update4
                     Button_Cancel.Enabled = True
                     Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
                     Label_SetCount.Text = Progress_Update.Value.ToString & "%"
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg5
-                    Label_Title1.Text = My.Resources.ReString_UpdateLabel1
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg5
+                    Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
 
                     If Copy_SaverFile(.UpdateFileName, .CopyFileName, .FileSize) = True Then
                         '8)USBアップデートファイルのコピー
                         '9)USBアップデートファイルの書き込み実行(PCは何もせず終了するのを待つ)
 
-                        Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg9
-                        Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+                        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg9
+                        Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
                         Button_Cancel.Enabled = False
 
                         Dim procCom As Process = Nothing
@@ -215,7 +215,7 @@ Public Class frm_Update4
 
                         ProcessWait(WAIT_TIME)
                     Else
-                        Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg15
+                        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg15
                         ret = False
                     End If
                 End If
@@ -226,7 +226,7 @@ Public Class frm_Update4
             '******************************
             '**VERSIONマニュアルダウンロード要求
             '******************************
-            With UpdateInfor(UPDATE_TYPE.UPDATE_C7000MANUALFILE)
+            With UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL)
                 If .UpdateReq = UPDATE_INF.UPDATE_TRUE Then
 
                     Progress_FileGet.Value = 0
@@ -236,15 +236,15 @@ Public Class frm_Update4
                     Button_Cancel.Enabled = True
                     Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
                     Label_SetCount.Text = Progress_Update.Value.ToString & "%"
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg5
-                    Label_Title1.Text = My.Resources.ReString_UpdateLabel1
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg5
+                    Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
 
                     If Copy_SaverFile(.UpdateFileName, .CopyFileName, .FileSize) = True Then
                         '8)USBアップデートファイルのコピー
                         '9)USBアップデートファイルの書き込み実行(PCは何もせず終了するのを待つ)
 
-                        Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg9
-                        Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+                        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg9
+                        Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
                         Button_Cancel.Enabled = False
 
                         Dim procCom As Process = Nothing
@@ -258,7 +258,7 @@ Public Class frm_Update4
 
                         ProcessWait(WAIT_TIME)
                     Else
-                        Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg15
+                        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg15
                         ret = False
                     End If
                 End If
@@ -273,7 +273,7 @@ Public Class frm_Update4
         '******************************
         '**C7000関係ツール ダウンロード要求
         '******************************
-        With UpdateInfor(UPDATE_TYPE.UPDATE_C7000TOOL)
+        With UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL)
             If .UpdateReq = UPDATE_INF.UPDATE_TRUE Then
                 Progress_FileGet.Value = 0
                 Progress_Update.Value = 0
@@ -282,15 +282,15 @@ Public Class frm_Update4
                 Button_Cancel.Enabled = True
                 Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
                 Label_SetCount.Text = Progress_Update.Value.ToString & "%"
-                Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg20
-                Label_Title1.Text = My.Resources.ReString_UpdateLabel1
+                Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg20
+                Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
 
                 .UpdateFileName = "http://www.update-server.example/media/Data_Transfer_Software3/APL/3.08/DataTransferSoftware_Guide_JPN.pdf"
                 .CopyFileName = UpdateTempPath & "\DataTransferSoftware_Guide_JPN.pdf"
 
                 If Copy_SaverFile(.UpdateFileName, .CopyFileName, .FileSize) = True Then
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg21
-                    Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg21
+                    Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
                     Button_Cancel.Enabled = False
 
                     Progress_Update.Style = ProgressBarStyle.Marquee
@@ -308,7 +308,7 @@ Public Class frm_Update4
                     ProcessWait(WAIT_TIME)
 
                 Else
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg22
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg22
                     ret = False
                 End If
             End If
@@ -321,19 +321,19 @@ Public Class frm_Update4
         '******************************
         '**ユーティリティバージョンファイルダウンロード要求
         '******************************
-        With UpdateInfor(UPDATE_TYPE.UPDATE_UTILITY)
+        With UpdateInfor(UPDATE_ITEM.ITEM_UTILITY)
             If .UpdateReq = UPDATE_INF.UPDATE_TRUE Then
                 Progress_FileGet.Value = 0
                 Progress_Update.Value = 0
                 Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
                 Label_SetCount.Text = Progress_Update.Value.ToString & "%"
-                Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg6
-                Label_Title1.Text = My.Resources.ReString_UpdateLabel1
+                Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg6
+                Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
 
                 If Copy_SaverFile(.UpdateFileName, .CopyFileName, .FileSize) = True Then
 
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg10
-                    Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg10
+                    Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
                     Dim procCom As Process = Nothing
                     procCom = Process.Start(.CopyFileName)
 
@@ -348,7 +348,7 @@ Public Class frm_Update4
                     Me.Close()
                     System.Windows.Forms.Application.Exit()
                 Else
-                    Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg16
+                    Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg16
                     ret = False
                 End If
             End If
@@ -444,9 +444,9 @@ SkipEnd:
 
     Public Sub UpDate_Comp()
         '****System
-        Label_UpdateMsg.Text = My.Resources.ReString_UpdateComp
-        Label_Title1.Text = My.Resources.ReString_UpdateLabel1
-        Label_Title2.Text = My.Resources.ReString_UpdateLabel2
+        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateComp
+        Label_Title1.Text = My.Resources.MyResources.ReString_UpdateLabel1
+        Label_Title2.Text = My.Resources.MyResources.ReString_UpdateLabel2
         Label_GetCount.Text = "100%"
         Label_SetCount.Text = "100%"
 
@@ -629,7 +629,7 @@ SkipEnd:
     Private Function Wait_ReConnect() As Boolean
         Dim ret As Boolean = True
 
-        Label_UpdateMsg.Text = My.Resources.ReString_UpdateMsg18
+        Label_UpdateMsg.Text = My.Resources.MyResources.ReString_UpdateMsg18
         Progress_Update.Style = ProgressBarStyle.Marquee
         Progress_Update.Value = 100
 

@@ -1,6 +1,6 @@
 Imports System.Globalization
 
-Module mdl_Global
+Public Module mdl_Global
 
     ''' <summary>
     ''' Holds the proxy settings stored under the Setting registry key.
@@ -379,6 +379,12 @@ Module mdl_Global
         MAX_ITEM
     End Enum
 
+    Enum WBAxis_LimitStep
+        LIMIT_5mK = 0
+        LIMIT_25mK = 1
+        LIMIT_004Duv = 2
+    End Enum
+
 
 #Region "Constants"
 
@@ -742,7 +748,7 @@ Module mdl_Global
         End If
     End Function
 
-    Public Function StringConvert_forCSV(ByVal Value As Double, ByVal LowLimito As Double, ByVal HighLimito As Double, ByVal DigitLeng As Integer, ByVal Unit As String) As String
+    Public Function StringConvert_forCSV(ByVal Value As Double, ByVal LowLimito As Double, ByVal HighLimito As Double, ByVal DigitLeng As Integer, Optional ByVal Unit As String = "") As String
         Dim ci As New CultureInfo("en-US")
 
         If Value < LowLimito Then
@@ -801,7 +807,7 @@ Module mdl_Global
         End If
     End Function
 
-    Public Function StringConvert_forCSV_LUX(ByVal Value As Double, ByVal LowLimito As Double, ByVal HighLimito As Double, ByVal LxType As ILLUMI_UNIT_TYPE, ByVal Unit As String) As String
+    Public Function StringConvert_forCSV_LUX(ByVal Value As Double, ByVal LowLimito As Double, ByVal HighLimito As Double, ByVal LxType As ILLUMI_UNIT_TYPE, Optional ByVal Unit As String = "") As String
         Dim ci As New CultureInfo("en-US")
 
         ' Same rounding and thresholds as StringConvert_LUX. Keep the two in step so the screen
@@ -947,7 +953,7 @@ Module mdl_Global
         If Lang = "de" Then
             ' Detects whether the German resources are in effect by comparing one known translated
             ' string. Every other language is assumed to match.
-            If My.Resources.ReString_CameraFilter = "Kamerafilter" Then
+            If My.Resources.MyResources.ReString_CameraFilter = "Kamerafilter" Then
                 Return True
             Else
                 Return False
@@ -1330,8 +1336,8 @@ Module mdl_Global
         Dim RetValue As String = ""
 
         If InforType = True Then
-            RetValue = RetValue & My.Resources.Restring_PresetList & "=" & _
-            Choose((PresetValue.SelectList + 1), My.Resources.ReString_Disable, My.Resources.ReString_Enable) & vbCrLf
+            RetValue = RetValue & My.Resources.MyResources.Restring_PresetList & "=" & _
+            Choose((PresetValue.SelectList + 1), My.Resources.MyResources.ReString_Disable, My.Resources.MyResources.ReString_Enable) & vbCrLf
         End If
 
         ' Same NG test as CalculBack_PresetValue. Tristimulus and illuminance are judged by
@@ -1361,21 +1367,21 @@ Module mdl_Global
                 RetValue = RetValue & "Pe" & "=" & StringConvert(PresetValue.DominantWL.ExcitationPurity, LIMITO_LOW_PE, LIMITO_HIGH_PE, 2, "%") & vbCrLf
             Else
                 If CALCUL_NG_CHK_VALUE > PresetValue.TristimulusValue.Y_Value Then
-                    RetValue = RetValue & My.Resources.ReString_TristimulusX10deg & "=" & StringConvert(PresetValue.TristimulusValue.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & ", "
-                    RetValue = RetValue & My.Resources.ReString_TristimulusY10deg & "=" & StringConvert(PresetValue.TristimulusValue.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & ", "
-                    RetValue = RetValue & My.Resources.ReString_TristimulusZ10deg & "=" & StringConvert(PresetValue.TristimulusValue.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & vbCrLf
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusX10deg & "=" & StringConvert(PresetValue.TristimulusValue.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & ", "
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusY10deg & "=" & StringConvert(PresetValue.TristimulusValue.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & ", "
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusZ10deg & "=" & StringConvert(PresetValue.TristimulusValue.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "") & vbCrLf
                 Else
-                    RetValue = RetValue & My.Resources.ReString_TristimulusX10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                    RetValue = RetValue & My.Resources.ReString_TristimulusY10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                    RetValue = RetValue & My.Resources.ReString_TristimulusZ10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusX10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusY10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                    RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusZ10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
                 End If
-                RetValue = RetValue & My.Resources.ReString_CIE1964xx10deg & "=" & StringConvert(PresetValue.CIE1931.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1964yy10deg & "=" & StringConvert(PresetValue.CIE1931.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1964zz10deg & "=" & StringConvert(PresetValue.CIE1931.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & vbCrLf
-                RetValue = RetValue & My.Resources.ReString_CIE1976uu10deg & "=" & StringConvert(PresetValue.CIE1976.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1976vv10deg & "=" & StringConvert(PresetValue.CIE1976.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & vbCrLf
-                RetValue = RetValue & My.Resources.Restring_DWL10deg & "=" & StringConvert(PresetValue.DominantWL.DWL, LIMITO_LOW_DWL, LIMITO_HIGH_DWL, 0, "nm") & ", "
-                RetValue = RetValue & My.Resources.Restring_pe10deg & "=" & StringConvert(PresetValue.DominantWL.ExcitationPurity, LIMITO_LOW_PE, LIMITO_HIGH_PE, 2, "%") & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964xx10deg & "=" & StringConvert(PresetValue.CIE1931.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964yy10deg & "=" & StringConvert(PresetValue.CIE1931.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964zz10deg & "=" & StringConvert(PresetValue.CIE1931.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1976uu10deg & "=" & StringConvert(PresetValue.CIE1976.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1976vv10deg & "=" & StringConvert(PresetValue.CIE1976.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "") & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.Restring_DWL10deg & "=" & StringConvert(PresetValue.DominantWL.DWL, LIMITO_LOW_DWL, LIMITO_HIGH_DWL, 0, "nm") & ", "
+                RetValue = RetValue & My.Resources.MyResources.Restring_pe10deg & "=" & StringConvert(PresetValue.DominantWL.ExcitationPurity, LIMITO_LOW_PE, LIMITO_HIGH_PE, 2, "%") & vbCrLf
             End If
 
             If CALCUL_NG_CHK_VALUE > PresetValue.TristimulusValue.Y_Value Then
@@ -1427,16 +1433,16 @@ Module mdl_Global
                 RetValue = RetValue & "λd" & "=" & CALCUL_NG_MESSAGE & ", "
                 RetValue = RetValue & "Pe" & "=" & CALCUL_NG_MESSAGE & "%" & vbCrLf
             Else
-                RetValue = RetValue & My.Resources.ReString_TristimulusX10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                RetValue = RetValue & My.Resources.ReString_TristimulusY10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                RetValue = RetValue & My.Resources.ReString_TristimulusZ10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
-                RetValue = RetValue & My.Resources.ReString_CIE1964xx10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1964yy10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1964zz10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
-                RetValue = RetValue & My.Resources.ReString_CIE1976uu10deg & "=" & CALCUL_NG_MESSAGE & ", "
-                RetValue = RetValue & My.Resources.ReString_CIE1976vv10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
-                RetValue = RetValue & My.Resources.Restring_DWL10deg & "=" & CALCUL_NG_MESSAGE & "nm" & ", "
-                RetValue = RetValue & My.Resources.Restring_pe10deg & "=" & CALCUL_NG_MESSAGE & "%" & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusX10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusY10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_TristimulusZ10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964xx10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964yy10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1964zz10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1976uu10deg & "=" & CALCUL_NG_MESSAGE & ", "
+                RetValue = RetValue & My.Resources.MyResources.ReString_CIE1976vv10deg & "=" & CALCUL_NG_MESSAGE & vbCrLf
+                RetValue = RetValue & My.Resources.MyResources.Restring_DWL10deg & "=" & CALCUL_NG_MESSAGE & "nm" & ", "
+                RetValue = RetValue & My.Resources.MyResources.Restring_pe10deg & "=" & CALCUL_NG_MESSAGE & "%" & vbCrLf
             End If
 
             If ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE And PPFD_Enable = True Then
@@ -1455,9 +1461,9 @@ Module mdl_Global
         End If
 
         ' Peak wavelength and PPFD are printed even when the colour values are NG.
-        RetValue = RetValue & My.Resources.Restring_PeakWL & "=" & StringConvert(PresetValue.PeakWL, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "nm")
+        RetValue = RetValue & My.Resources.MyResources.Restring_PeakWL & "=" & StringConvert(PresetValue.PeakWL, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "nm")
         If PPFD_Enable = True Then
-            RetValue = RetValue & ", " & My.Resources.ReString_PPFD & "=" & StringConvert(PresetValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1, My.Resources.ReString_PPFD_Unit)
+            RetValue = RetValue & ", " & My.Resources.MyResources.ReString_PPFD & "=" & StringConvert(PresetValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1, My.Resources.MyResources.ReString_PPFD_Unit)
         End If
         RetValue = RetValue & vbCrLf
 
