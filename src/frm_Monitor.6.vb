@@ -129,6 +129,8 @@ Partial Public Class frm_Monitor
 
     ' Save the Chart Image
     Public Function Save_Chart(ByVal ChartType As CHART_TYPE, ByVal FileName As String, ByVal ImageType As Integer) As Boolean
+        ' Bitmap.Save hands the name to the native image library, which Mono's MONO_IOMAP does not cover.
+        FileName = FileName.Replace("\"c, IO.Path.DirectorySeparatorChar)
 
         ' The quality is declared Long so the Long overload of EncoderParameter is used, which is
         ' the value type the JPEG quality setting takes; 100 is the highest quality.
