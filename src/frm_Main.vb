@@ -567,7 +567,6 @@ Public Class frm_Main
                 UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL).InstLanguage = ""
             End Try
 
-            RegUtility(UPDATE_ITEM.ITEM_C700MANUAL).Close()
         End If
 
         If RegUtility(UPDATE_ITEM.ITEM_C7000MANUAL) Is Nothing Then
