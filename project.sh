@@ -32,8 +32,10 @@ case "${1:-}" in
     need_display
     out=$(mktemp)
     set +e
-    mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow 2>&1 | tee "$out"
-    rc=${PIPESTATUS[0]}
+    # To a file, not a pipe: a stand-in left running by a failed test must not hold the output open.
+    mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow > "$out" 2>&1
+    rc=$?
+    cat "$out"
     set -e
     sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" |
       { read -r t e f s && echo "$((t - f - s)) passed, $((f + e)) failed, $s skipped"; }
@@ -42,10 +44,22 @@ case "${1:-}" in
     ;;
   start)
     shift
-    dotnet build "$top/src/C700Utility.vbproj" -nologo -v q
+    for p in src/C700Utility.vbproj stubs/MeterStandIn/MeterStandIn.vbproj stubs/Installer/Installer.vbproj; do
+      dotnet build "$top/$p" -nologo -v q
+    done
     need_display
-    cd "$top/src/bin/Debug/net48"
-    mono C700Utility.exe "$@"
+    app="$top/src/bin/Debug/net48"
+    work=$(mktemp -d)
+    cp "$top/stubs/MeterStandIn/state.txt" "$work/meter.txt"
+    mono "$top/stubs/MeterStandIn/bin/Debug/net48/MeterStandIn.exe" "$work/meter.txt" > "$work/meter.log" &
+    meter_pid=$!
+    python3 -m http.server --bind 127.0.0.1 "${UPDATE_PORT:-8765}" --directory "$top/stubs/UpdateServer/site" > "$work/server.log" 2>&1 &
+    server_pid=$!
+    trap 'kill $meter_pid $server_pid ${xvfb_pid:-} 2>/dev/null || true' EXIT
+    mono "$top/stubs/Installer/bin/Debug/net48/Installer.exe" "/Path=$app"
+    echo "meter stand-in: pid $meter_pid, state $work/meter.txt; update server: http://127.0.0.1:${UPDATE_PORT:-8765}"
+    cd "$app"
+    mono C700Utility.exe "/UpInfo=http://127.0.0.1:${UPDATE_PORT:-8765}" "$@"
     ;;
   *)
     echo "usage: $0 install | test | start [switches]" >&2; exit 2 ;;
