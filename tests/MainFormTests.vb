@@ -17,23 +17,6 @@ Public Class MainFormTests
         File.WriteAllText(Meter.StatePath, Regex.Replace(File.ReadAllText(Meter.StatePath), "(?m)^status = \w+", "status = " & Status))
     End Sub
 
-    ''' <summary>Runs Open (which shows T modally); once T is shown, Inspect reads it and it is closed.</summary>
-    Private Shared Sub WhileShown(Of T As Form)(Open As Action, Inspect As Action(Of T))
-        Dim Poll As New Timer With {.Interval = 50}
-        AddHandler Poll.Tick,
-            Sub()
-                Dim Dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                If Dialog IsNot Nothing AndAlso Dialog.Visible Then
-                    Poll.Stop()
-                    Inspect(Dialog)
-                    Dialog.Close()
-                End If
-            End Sub
-        Poll.Start()
-        Open()
-        Poll.Dispose()
-    End Sub
-
     <Fact>
     Public Sub ConnectionStatesSetTextPictureAndButtons()
         Using Meter As New MeterStandIn()

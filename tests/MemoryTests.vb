@@ -35,29 +35,6 @@ Public Class MemoryTests
             "[title]" & vbLf & "name = STAGE" & vbLf & Reading("0031", 0, 1, "6500", "00", 0.5) & Reading("0032", 1, 1, "6600", "00", 0.5))
     End Sub
 
-    ''' <summary>Runs Open, which shows a T modally; once it is shown, Inspect gets it and then it is closed.
-    ''' A failure inside is thrown here.</summary>
-    Private Shared Sub WhileShown(Of T As Form)(Open As Action, Inspect As Action(Of T))
-        Dim Failure As Exception = Nothing
-        Using Poll As New Timer With {.Interval = 50}
-            AddHandler Poll.Tick,
-                Sub()
-                    Dim Dialog = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(F) F.Visible)
-                    If Dialog Is Nothing Then Return
-                    Poll.Stop()
-                    Try
-                        Inspect(Dialog)
-                    Catch ex As Exception
-                        Failure = ex
-                    End Try
-                    Dialog.Close()
-                End Sub
-            Poll.Start()
-            Open()
-        End Using
-        If Failure IsNot Nothing Then Throw New Exception("while " & GetType(T).Name & " was shown", Failure)
-    End Sub
-
     ''' <summary>Clicks Memory in the main window (WorkButton_Click: RT1, MN, SAr, FTr, then the dialog).</summary>
     Private Shared Sub InMemory(Meter As MeterStandIn, Inspect As Action(Of frm_Memory))
         GiveMemory(Meter)

@@ -58,29 +58,6 @@ Public Class SettingTests
         Form.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, Args)
     End Sub
 
-    ''' <summary>Runs Open, which shows T modally; once T is shown, Act drives it (and closes it). A failure
-    ''' inside the modal loop closes T and is thrown here.</summary>
-    Private Shared Sub WhileShown(Of T As Form)(Open As Action, Act As Action(Of T))
-        Dim Failure As Exception = Nothing
-        Dim Poll As New Timer With {.Interval = 50}
-        AddHandler Poll.Tick,
-            Sub()
-                Dim Dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                If Dialog Is Nothing OrElse Not Dialog.Visible Then Return
-                Poll.Stop()
-                Try
-                    Act(Dialog)
-                Catch ex As Exception
-                    Failure = ex
-                    Dialog.Close()
-                End Try
-            End Sub
-        Poll.Start()
-        Open()
-        Poll.Dispose()
-        If Failure IsNot Nothing Then Throw New Exception("in " & GetType(T).Name, Failure)
-    End Sub
-
     <Fact>
     Public Sub Opening_ShowsTheMetersSettingsAndPresets()
         Using Meter As New MeterStandIn()
