@@ -38,14 +38,7 @@ Public Class MemoryTests
     ''' <summary>Clicks Memory in the main window (WorkButton_Click: RT1, MN, SAr, FTr, then the dialog).</summary>
     Private Shared Sub InMemory(Meter As MeterStandIn, Inspect As Action(Of frm_Memory))
         GiveMemory(Meter)
-        Dim Main = TestProgram.MainForm()
-        Main.USB_ConnectCheck(True)
-        Dim Click = GetType(frm_Main).GetMethod("WorkButton_Click", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Try
-            WhileShown(Sub() Click.Invoke(Main, {Main.Button_Memory, EventArgs.Empty}), Inspect)
-        Finally
-            Main.IntervalTimer.Enabled = False
-        End Try
+        FromMainWindow(TestProgram.MainForm().Button_Memory, Inspect)
     End Sub
 
     ''' <summary>Clicks Button and answers the message box it asks with Yes.</summary>

@@ -10,21 +10,14 @@ Public Class SettingTests
         Assert.Equal(0L, USBCtr.CommandCtr_String(Cmd, Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Kind))
     End Sub
 
-    ''' <summary>What WorkButton_Click does before it opens a dialog (frm_Main.vb:168-214), for the CL-70F.</summary>
-    Private Shared Sub Preamble()
-        Assert.Equal(frm_Main.USBCONNECT_TYPE.USB_CONNECT_IDLE, TestProgram.MainForm().USB_ConnectCheck(True))
-        Send("RT1")
-        Send("MN")
-        Assert.Equal("CL-70F", USBCtr.Binary2String(Response).Replace(Chr(0), ""))
-        ModelType = MODEL_CODE.MODEL_C7000
-        LimitoLowCCT_Ambient = 1563
-        LimitoHighCCT_Ambient = 100000
-        LimitoLowCCT_Flash = 2500
-        LimitoHighCCT_Flash = 100000
-        Send("SAr")
-        DestinationCountry = CType(USBCtr.Binary2String(Response), DESTINATION_COUNTRY)
-        Send("FTr")
-        ftcdMonitor = CType(USBCtr.Binary2String(Response), FT_CD_CTR)
+    ''' <summary>Clicks Setting in the main window; Act gets frm_Setting while it is shown, after the
+    ''' program has taken the meter for a CL-70F.</summary>
+    Private Shared Sub InSetting(Act As Action(Of frm_Setting))
+        FromMainWindow(Of frm_Setting)(TestProgram.MainForm().Button_Setting,
+            Sub(Dlg)
+                Assert.Equal(MODEL_CODE.MODEL_C7000, ModelType)
+                Act(Dlg)
+            End Sub)
     End Sub
 
     ''' <summary>The values of Key in every [Section] of the state file, in order.</summary>
@@ -61,9 +54,7 @@ Public Class SettingTests
     <Fact>
     Public Sub Opening_ShowsTheMetersSettingsAndPresets()
         Using Meter As New MeterStandIn()
-            Preamble()
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
                 Assert.Equal({"Tab_ToolBox_C7000", "Tab_Custom_C7000", "Tab_Preset2deg_C7000", "Tab_Preset10deg_C7000", "Tab_HW", "Tab_Init"},
                              Dlg.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Name))
                 Dim M = Function(Key As String) State(Meter, "meter", Key)
@@ -85,20 +76,20 @@ Public Class SettingTests
                 Assert.Contains("Tcp=" & CInt(State(Meter, "preset 1 01", "tcp")) & "K", Dlg.Label_PresetInfor_10D.Text)
                 Assert.False(Dlg.Label11.Visible)
                 Assert.Equal(Dlg.Combo_LightUnit_C7000.Top, Dlg.Combo_YAxis_C7000.Top)
-            End Using
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub Ok_WritesTheChangesAndTheNextOpeningShowsThem()
         Using Meter As New MeterStandIn()
-            Preamble()
-            Dim Preset2, Preset10 As String
+            Dim Preset2 As String = Nothing, Preset10 As String = Nothing
+            Dim Closed As frm_Setting = Nothing
             Dim Numbers = Function(v As String) String.Join(" ", v.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(n) CSng(n).ToString("R")))
             Dim Preset = Function() {"title", "tcp", "duv", "y", "peak", "ra", "r", "ppfd"}.Select(Function(k) If(k = "title", State(Meter, "preset 1 01", k), Numbers(State(Meter, "preset 1 01", k)))).ToArray()
             Dim Kept = Preset()
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
+                Closed = Dlg
                 With Dlg
                     .Combo_PresetSelect2deg_C7000.SelectedIndex = .Combo_PresetSelect2deg_C7000.Items.Count - 1
                     .Combo_PresetSelect10deg_C7000.SelectedIndex = .Combo_PresetSelect10deg_C7000.Items.Count - 1
@@ -115,31 +106,28 @@ Public Class SettingTests
                     .Text_UserInfor.Text = "LAB 2"
                     .Combo_ViewAngle.SelectedIndex = 1
                     .Button_OK.PerformClick()
-                    Assert.True(.IsDisposed)
                 End With
-            End Using
+            End Sub)
+            Assert.True(Closed.IsDisposed)
             Dim Expected = {Preset2, Preset10, "NEW TITLE", "2", "0,10", "17", "3", "2", "5", "2", "LAB 2", "1"}
             Assert.Equal(Expected, {"preset_2deg", "preset_10deg", "memory_title", "exposure", "shutter", "y_axis", "power_off", "backlight", "backlight_off", "language", "user_info", "view_angle"}.Select(Function(k) State(Meter, "meter", k)))
             ' The EPw blocks carry the presets back unchanged.
             Assert.Equal(Kept, Preset())
 
-            Using Again As New frm_Setting()
-                Again.Show()
+            InSetting(Sub(Again)
                 Assert.Equal("NEW TITLE", Again.TextBox_MemoryTitle_C7000.Text)
                 Assert.Equal(9, Again.Combo_ShutterSpeed.SelectedIndex)
                 Assert.Equal(17, Again.Combo_YAxis_C7000.SelectedIndex)
                 Assert.Equal(1, Again.Combo_ViewAngle.SelectedIndex)
                 Assert.Equal(Preset2, Again.Combo_PresetSelect2deg_C7000.Text.Substring(0, 2))
-            End Using
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub Ok_IsDisabledWhileTitleOrUserInformationIsInvalid()
         Using Meter As New MeterStandIn()
-            Preamble()
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
                 Pump(400)
                 Assert.True(Dlg.Button_OK.Enabled)
                 Dlg.TextBox_MemoryTitle_C7000.Text = ""
@@ -152,16 +140,14 @@ Public Class SettingTests
                 Dlg.Text_UserInfor.Text = "LAB 2"
                 Pump(400)
                 Assert.True(Dlg.Button_OK.Enabled)
-            End Using
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub EditingTcpDuvAndY_RecomputesTheSummaryAndOkWritesIt()
         Using Meter As New MeterStandIn()
-            Preamble()
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
                 Dlg.TabControl1.SelectedTab = Dlg.Tab_Preset2deg_C7000
                 WhileShown(Of frm_PresetEdit_C7000)(
                     Sub() Dlg.Button_Edit_C7000_2D.PerformClick(),
@@ -190,7 +176,7 @@ Public Class SettingTests
                     End Sub)
                 Assert.Contains("Tcp=4000K", Dlg.Label_PresetInfor_2D.Text)
                 Dlg.Button_OK.PerformClick()
-            End Using
+            End Sub)
             Assert.Equal(4000.0F, CSng(State(Meter, "preset 0 01", "tcp")))
             Assert.Equal(0.0F, CSng(State(Meter, "preset 0 01", "duv")))
             Assert.Equal(2000.0, CDbl(State(Meter, "preset 0 01", "y")))
@@ -200,22 +186,22 @@ Public Class SettingTests
     <Fact>
     Public Sub Memory_ListsTitlesAndReadings_AndOkFillsThePreset()
         Using Meter As New MeterStandIn()
-            Preamble()
-            Using Edit As New frm_PresetEdit_C7000()
-                Edit.PresetValue.CRI.Ri = New Single(14) {}
-                Edit.PresetValue.Tcp.Tcp = 2500000
-                Edit.Show()
-                Assert.Equal("---", Edit.TextBox_Tcp.Text)
-                Dim Titles, Readings As String()
-                WhileShown(Of frm_MemorySelect)(
-                    Sub() Edit.Button_Memory.PerformClick(),
-                    Sub(Pick)
-                        Titles = Pick.ListBox_Title.Items.Cast(Of String).ToArray()
-                        Pick.ListBox_Title.SelectedIndex = 0
-                        Readings = Pick.ListBox_LinkValue.Items.Cast(Of String).ToArray()
-                        Assert.False(Pick.Button_OK.Enabled)
-                        Pick.ListBox_LinkValue.SelectedIndex = 0
-                        Pick.Button_OK.PerformClick()
+            InSetting(Sub(Dlg)
+                Using Edit As New frm_PresetEdit_C7000()
+                    Edit.PresetValue.CRI.Ri = New Single(14) {}
+                    Edit.PresetValue.Tcp.Tcp = 2500000
+                    Edit.Show()
+                    Assert.Equal("---", Edit.TextBox_Tcp.Text)
+                    Dim Titles As String() = Nothing, Readings As String() = Nothing
+                    WhileShown(Of frm_MemorySelect)(
+                        Sub() Edit.Button_Memory.PerformClick(),
+                        Sub(Pick)
+                            Titles = Pick.ListBox_Title.Items.Cast(Of String).ToArray()
+                            Pick.ListBox_Title.SelectedIndex = 0
+                            Readings = Pick.ListBox_LinkValue.Items.Cast(Of String).ToArray()
+                            Assert.False(Pick.Button_OK.Enabled)
+                            Pick.ListBox_LinkValue.SelectedIndex = 0
+                            Pick.Button_OK.PerformClick()
                     End Sub)
                 Assert.Equal(States(Meter, "title", "name"), Titles)
                 Dim Tcp = CSng(State(Meter, "reading", "tcp"))
@@ -226,16 +212,16 @@ Public Class SettingTests
                 Assert.Equal(CSng(State(Meter, "reading", "ppfd")), Edit.PresetValue.PPFD)
                 Assert.Contains("Tcp=" & Tcp.ToString("F0") & "K", Edit.Label_PresetInfor.Text)
             End Using
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub CustomDefault_ResetsCustomSettingsAndPresetsAndReloads()
         Using Meter As New MeterStandIn()
-            Preamble()
+            Assert.Equal(frm_Main.USBCONNECT_TYPE.USB_CONNECT_IDLE, TestProgram.MainForm().USB_ConnectCheck(True))
             Send("POw,3")
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
                 Assert.Equal(3, Dlg.Combo_AutoPowerOff_C7000.SelectedIndex)
                 ' Button_CustomDefault_Click after its Yes (frm_Setting.5.vb:191-196).
                 Send("SR0", Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
@@ -246,18 +232,17 @@ Public Class SettingTests
                 Assert.Equal("01 ", Dlg.Combo_PresetEditSelect_C7000_2D.Items(0))
                 Assert.Contains("Tcp=" & CALCUL_NG_MESSAGE & "K", Dlg.Label_PresetInfor_2D.Text)
                 Assert.Equal(State(Meter, "meter", "memory_title"), Dlg.TextBox_MemoryTitle_C7000.Text)
-            End Using
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub AllDefault_AlsoResetsTitleUserAndViewAngleAndReloads()
         Using Meter As New MeterStandIn()
-            Preamble()
+            Assert.Equal(frm_Main.USBCONNECT_TYPE.USB_CONNECT_IDLE, TestProgram.MainForm().USB_ConnectCheck(True))
             Send("MTw,OLD" & New String(Chr(0), 13))
             Send("AGw,1")
-            Using Dlg As New frm_Setting()
-                Dlg.Show()
+            InSetting(Sub(Dlg)
                 Assert.Equal("OLD", Dlg.TextBox_MemoryTitle_C7000.Text)
                 ' Button_AllDefault_Click after its two Yes answers (frm_Setting.5.vb:221-226).
                 Send("SR1", Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
@@ -268,7 +253,7 @@ Public Class SettingTests
                 Assert.Equal(0, Dlg.Combo_ViewAngle.SelectedIndex)
                 Assert.Equal(0, Dlg.Combo_PresetSelect2deg_C7000.SelectedIndex)
                 Assert.Equal(6, Dlg.TabControl1.TabPages.Count)
-            End Using
+            End Sub)
         End Using
     End Sub
 End Class

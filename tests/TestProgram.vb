@@ -18,13 +18,14 @@ Public Module TestProgram
     ''' <summary>Runs Open, which shows a T modally; once it is shown, Act drives it, and it is closed if Act
     ''' left it open. A failure inside the modal loop is thrown here.</summary>
     Public Sub WhileShown(Of T As Form)(Open As Action, Act As Action(Of T))
-        Dim Failure As Exception = Nothing
+        Dim Failure As Exception = Nothing, Shown = False
         Using Poll As New Timer With {.Interval = 50}
             AddHandler Poll.Tick,
                 Sub()
                     Dim Dialog = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(F) F.Visible)
                     If Dialog Is Nothing Then Return
                     Poll.Stop()
+                    Shown = True
                     Try
                         Act(Dialog)
                     Catch ex As Exception
@@ -36,5 +37,19 @@ Public Module TestProgram
             Open()
         End Using
         If Failure IsNot Nothing Then Throw New Exception("while " & GetType(T).Name & " was shown", Failure)
+        Assert.True(Shown, GetType(T).Name & " was never shown")
+    End Sub
+
+    ''' <summary>Clicks Button of the main window once the meter answers as idle, as a user does:
+    ''' WorkButton_Click sends RT1, MN, SAr and FTr, then shows its dialog T, which Act gets while it is shown.</summary>
+    Public Sub FromMainWindow(Of T As Form)(Button As Button, Act As Action(Of T))
+        Dim Form = MainForm()
+        Assert.Equal(frm_Main.USBCONNECT_TYPE.USB_CONNECT_IDLE, Form.USB_ConnectCheck(True))
+        Dim Click = GetType(frm_Main).GetMethod("WorkButton_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Try
+            WhileShown(Sub() Click.Invoke(Form, {Button, EventArgs.Empty}), Act)
+        Finally
+            Form.IntervalTimer.Enabled = False
+        End Try
     End Sub
 End Module
