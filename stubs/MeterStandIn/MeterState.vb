@@ -65,11 +65,7 @@ Public Class MeterState
         End While
         Meter = New Section("meter")
         Titles.Clear()
-        For t = 0 To 1
-            For n = 0 To 4
-                Presets(t, n) = EmptyPreset(t, n + 1)
-            Next
-        Next
+        ClearPresets()
         Dim Current As Section = Meter
         For i = i To Lines.Length - 1
             Dim Line = Lines(i).Trim()
@@ -114,7 +110,16 @@ Public Class MeterState
         LastText = Text
     End Sub
 
-    Public Shared Function EmptyPreset(t As Integer, n As Integer) As Section
+    ''' <summary>All ten presets back to empty ones.</summary>
+    Public Sub ClearPresets()
+        For t = 0 To 1
+            For n = 0 To 4
+                Presets(t, n) = EmptyPreset(t, n + 1)
+            Next
+        Next
+    End Sub
+
+    Private Shared Function EmptyPreset(t As Integer, n As Integer) As Section
         Dim p As New Section("preset " & t & " " & n.ToString("D2"))
         p("select") = "0"
         p("title") = ""
