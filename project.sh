@@ -53,13 +53,24 @@ case "${1:-}" in
     cp "$top/stubs/MeterStandIn/state.txt" "$work/meter.txt"
     mono "$top/stubs/MeterStandIn/bin/Debug/net48/MeterStandIn.exe" "$work/meter.txt" > "$work/meter.log" &
     meter_pid=$!
-    python3 -m http.server --bind 127.0.0.1 "${UPDATE_PORT:-8765}" --directory "$top/stubs/UpdateServer/site" > "$work/server.log" 2>&1 &
+    # The served copy of the site gets the built installer stand-in as each listed setup (.exe), and its size.
+    cp -r "$top/stubs/UpdateServer/site" "$work/site"
+    setup="$top/stubs/Installer/bin/Debug/net48/Installer.exe"
+    list="$work/site/SoftwareUpdate/CL-70F/UpdateInformation.txt"
+    grep '\.exe,' "$list" | while IFS=, read -r _ lang _ version _ folder file _; do
+      mkdir -p "$work/site/SoftwareUpdate/CL-70F/$folder/$version/$lang"
+      cp "$setup" "$work/site/SoftwareUpdate/CL-70F/$folder/$version/$lang/$file"
+    done
+    sed -i "s/\.exe,[0-9]*/.exe,$(stat -c %s "$setup")/" "$list"
+    python3 -m http.server --bind 127.0.0.1 "${UPDATE_PORT:-8765}" --directory "$work/site" > "$work/server.log" 2>&1 &
     server_pid=$!
     trap 'kill $meter_pid $server_pid ${xvfb_pid:-} 2>/dev/null || true' EXIT
-    mono "$top/stubs/Installer/bin/Debug/net48/Installer.exe" "/Path=$app"
+    mono "$setup" "/Path=$app"
     echo "meter stand-in: pid $meter_pid, state $work/meter.txt; update server: http://127.0.0.1:${UPDATE_PORT:-8765}"
     cd "$app"
-    mono C700Utility.exe "/UpInfo=http://127.0.0.1:${UPDATE_PORT:-8765}" "$@"
+    # Through a pipe, which stays open while a setup that the program started, or the program that the
+    # utility's setup starts again, still runs: the stand-ins stay until then.
+    mono C700Utility.exe "/UpInfo=http://127.0.0.1:${UPDATE_PORT:-8765}" "$@" 2>&1 | cat
     ;;
   *)
     echo "usage: $0 install | test | start [switches]" >&2; exit 2 ;;

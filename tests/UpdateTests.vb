@@ -1,14 +1,16 @@
 ' The update wizard (Update button → frm_Update1-4, frm_ProxySetting) run through the program's own
 ' code with the meter stand-in, the update server stand-in (Python's http.server over a copy of
-' stubs/UpdateServer/site) and the installer stand-in (stubs/Installer).
+' stubs/UpdateServer/site) and the installer stand-in (stubs/Installer), which is also the served setups.
 Imports System.Diagnostics
 Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
 Imports Texts = C700_Utility.My.Resources.MyResources
 
 Public Class UpdateTests
     Implements IDisposable
 
     Private Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Private Shared ReadOnly Installer As String = Path.Combine(Root, "stubs", "Installer", "bin", "Debug", "net48", "Installer.exe")
     Private ReadOnly Meter As New MeterStandIn()
     Private ReadOnly Site As String = Path.Combine(Path.GetTempPath(), "UpdateTests-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Folder As String
@@ -19,9 +21,9 @@ Public Class UpdateTests
         ' The main window's Load sets the defaults (server, folder, AppPath, proxy) that this replaces.
         TestProgram.MainForm()
         SavedProxy = AppSettingInfor.ProxyCtr
-        Using Installer = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Root, "stubs", "Installer", "bin", "Debug", "net48", "Installer.exe") & """ /Path=""" & AppPath & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Installer.StandardOutput.ReadToEnd()
-            Installer.WaitForExit()
+        Using Install = Process.Start(New ProcessStartInfo("mono", """" & Installer & """ /Path=""" & AppPath & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Install.StandardOutput.ReadToEnd()
+            Install.WaitForExit()
         End Using
         For Each F In Directory.GetFiles(Path.Combine(Root, "stubs", "UpdateServer", "site"), "*", SearchOption.AllDirectories)
             Dim Target = Site & F.Substring(Path.Combine(Root, "stubs", "UpdateServer", "site").Length)
@@ -29,6 +31,14 @@ Public Class UpdateTests
             File.Copy(F, Target)
         Next
         Folder = Path.Combine(Site, "SoftwareUpdate", "CL-70F")
+        ' As the start command serves it: the installer stand-in under each listed setup's name, and its size.
+        Dim List = Path.Combine(Folder, "UpdateInformation.txt")
+        For Each Item In File.ReadAllLines(List).Select(Function(L) L.Split(","c)).Where(Function(F) F.Length > 7 AndAlso F(6).EndsWith(".exe"))
+            Dim Target = Path.Combine(Folder, Item(5), Item(3), Item(1), Item(6))
+            Directory.CreateDirectory(Path.GetDirectoryName(Target))
+            File.Copy(Installer, Target)
+        Next
+        File.WriteAllText(List, Regex.Replace(File.ReadAllText(List), "\.exe,\d+", ".exe," & New FileInfo(Installer).Length))
         Dim Listener As New TcpListener(Net.IPAddress.Loopback, 0)
         Listener.Start()
         Dim Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
@@ -157,7 +167,7 @@ Public Class UpdateTests
     <Fact>
     Public Sub Step2_ReadsListAndChecksSizes()
         Dim List = Path.Combine(Folder, "UpdateInformation.txt")
-        File.WriteAllText(List, File.ReadAllText(List).Replace("CL-70F_Manual_ENG.pdf,1536", "CL-70F_Manual_ENG.pdf,1535"))
+        File.WriteAllText(List, Regex.Replace(File.ReadAllText(List), "(_Manual_[^,]*\.exe),\d+", "$1,1"))
         Dim Step2 As String = Nothing
         RunWizard(Sub(F)
                       If TypeOf F Is frm_Update1 Then Click(CType(F, frm_Update1).Button_Next)
@@ -175,7 +185,7 @@ Public Class UpdateTests
         End With
         ' The manual's listed size no longer matches what the server sends, so it is dropped.
         Assert.Equal("1.00", UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL).AfterVersion)
-        Assert.Equal("1.00", UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).AfterVersion)
+        Assert.Equal("1.01", UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).AfterVersion)
     End Sub
 
     <Fact>
@@ -193,7 +203,7 @@ Public Class UpdateTests
                           Click(Page3.Button_Cancel)
                       End If
                   End Sub)
-        Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.00", "False,False", "True"}, Seen)
+        Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, Seen)
     End Sub
 
     <Fact>
@@ -206,6 +216,7 @@ Public Class UpdateTests
                       Dim Page3 = TryCast(F, frm_Update3)
                       If Page3 IsNot Nothing AndAlso Page3.Check_Manual.Checked Then
                           Page3.Check_Manual.Checked = False
+                          Page3.Check_Utility.Checked = False
                           Click(Page3.Button_Next)
                       End If
                       Dim Page4 = TryCast(F, frm_Update4)
@@ -226,6 +237,31 @@ Public Class UpdateTests
         Assert.Equal(0, USBCtr.CommandCtr_String("FV", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL))
         Assert.Equal((Sum And &HFFFF).ToString("X4"), USBCtr.Binary2String(Response).Replace(ControlChars.NullChar, "").Substring(11, 4))
         Assert.Contains("," & (Sum And &HFFFF).ToString("X4") & ",", File.ReadAllText(Path.Combine(Folder, "UpdateInformation.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Step4_RunsManualSetup()
+        ' The utility's setup is left out: the wizard ends the program after starting it.
+        Dim Done As String = Nothing
+        RunWizard(Sub(F)
+                      If TypeOf F Is frm_Update1 Then Click(CType(F, frm_Update1).Button_Next)
+                      If TypeOf F Is frm_Update2 AndAlso CType(F, frm_Update2).Button_Next.Enabled Then Click(CType(F, frm_Update2).Button_Next)
+                      Dim Page3 = TryCast(F, frm_Update3)
+                      If Page3 IsNot Nothing AndAlso Page3.Check_FW.Checked Then
+                          Page3.Check_FW.Checked = False
+                          Page3.Check_Utility.Checked = False
+                          Click(Page3.Button_Next)
+                      End If
+                      Dim Page4 = TryCast(F, frm_Update4)
+                      If Page4 IsNot Nothing AndAlso Page4.Button_OK.Enabled AndAlso Done Is Nothing Then
+                          Done = Page4.Label_UpdateMsg.Text
+                          Click(Page4.Button_OK)
+                      End If
+                  End Sub)
+        Assert.Equal(Texts.ReString_UpdateComp, Done)
+        Using Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(If(Environment.Is64BitOperatingSystem, "SOFTWARE\WOW6432Node\", "SOFTWARE\") & "SYVOZA JALNEVO, INC.\CL-70F\Manual")
+            Assert.Equal({"1.01", AppPath}, {Key.GetValue("Version"), Key.GetValue("Path")})
+        End Using
     End Sub
 
     <Fact>
