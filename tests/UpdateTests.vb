@@ -206,28 +206,39 @@ Public Class UpdateTests
         Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, Seen)
     End Sub
 
-    <Fact>
-    Public Sub Step4_WritesFirmwareToMeter()
-        Dim Downloaded = False
+    ''' <summary>Goes through pages 1 to 3, unticking on page 3 the boxes that Untick names, and returns the
+    ''' message that page 4 shows once OK is enabled. OnPage4, if given, runs at every poll of page 4.</summary>
+    Private Function RunUpdate(Untick As Func(Of frm_Update3, CheckBox()), Optional OnPage4 As Action = Nothing) As String
+        Dim Unticked = False
         Dim Done As String = Nothing
         RunWizard(Sub(F)
                       If TypeOf F Is frm_Update1 Then Click(CType(F, frm_Update1).Button_Next)
                       If TypeOf F Is frm_Update2 AndAlso CType(F, frm_Update2).Button_Next.Enabled Then Click(CType(F, frm_Update2).Button_Next)
                       Dim Page3 = TryCast(F, frm_Update3)
-                      If Page3 IsNot Nothing AndAlso Page3.Check_Manual.Checked Then
-                          Page3.Check_Manual.Checked = False
-                          Page3.Check_Utility.Checked = False
+                      If Page3 IsNot Nothing AndAlso Not Unticked Then
+                          Unticked = True
+                          For Each Box In Untick(Page3)
+                              Box.Checked = False
+                          Next
                           Click(Page3.Button_Next)
                       End If
                       Dim Page4 = TryCast(F, frm_Update4)
                       If Page4 IsNot Nothing Then
-                          Downloaded = Downloaded OrElse (UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).CopyFileName.StartsWith(UpdateTempPath) AndAlso File.Exists(UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).CopyFileName))
+                          If OnPage4 IsNot Nothing Then OnPage4()
                           If Page4.Button_OK.Enabled AndAlso Done Is Nothing Then
                               Done = Page4.Label_UpdateMsg.Text
                               Click(Page4.Button_OK)
                           End If
                       End If
                   End Sub)
+        Return Done
+    End Function
+
+    <Fact>
+    Public Sub Step4_WritesFirmwareToMeter()
+        Dim Downloaded = False
+        Dim Done = RunUpdate(Function(P) {P.Check_Manual, P.Check_Utility},
+                             Sub() Downloaded = Downloaded OrElse (UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).CopyFileName.StartsWith(UpdateTempPath) AndAlso File.Exists(UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).CopyFileName)))
         Assert.True(Downloaded)
         Assert.Equal(Texts.ReString_UpdateComp, Done)
         Dim Served = File.ReadAllLines(Path.Combine(Folder, "Firmware", "01-03-00", "CL-70F_Firmware.txt")).Where(Function(L) L <> "" AndAlso "UFI".Contains(L(0)))
@@ -242,23 +253,7 @@ Public Class UpdateTests
     <Fact>
     Public Sub Step4_RunsManualSetup()
         ' The utility's setup is left out: the wizard ends the program after starting it.
-        Dim Done As String = Nothing
-        RunWizard(Sub(F)
-                      If TypeOf F Is frm_Update1 Then Click(CType(F, frm_Update1).Button_Next)
-                      If TypeOf F Is frm_Update2 AndAlso CType(F, frm_Update2).Button_Next.Enabled Then Click(CType(F, frm_Update2).Button_Next)
-                      Dim Page3 = TryCast(F, frm_Update3)
-                      If Page3 IsNot Nothing AndAlso Page3.Check_FW.Checked Then
-                          Page3.Check_FW.Checked = False
-                          Page3.Check_Utility.Checked = False
-                          Click(Page3.Button_Next)
-                      End If
-                      Dim Page4 = TryCast(F, frm_Update4)
-                      If Page4 IsNot Nothing AndAlso Page4.Button_OK.Enabled AndAlso Done Is Nothing Then
-                          Done = Page4.Label_UpdateMsg.Text
-                          Click(Page4.Button_OK)
-                      End If
-                  End Sub)
-        Assert.Equal(Texts.ReString_UpdateComp, Done)
+        Assert.Equal(Texts.ReString_UpdateComp, RunUpdate(Function(P) {P.Check_FW, P.Check_Utility}))
         Using Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(If(Environment.Is64BitOperatingSystem, "SOFTWARE\WOW6432Node\", "SOFTWARE\") & "SYVOZA JALNEVO, INC.\CL-70F\Manual")
             Assert.Equal({"1.01", AppPath}, {Key.GetValue("Version"), Key.GetValue("Path")})
         End Using
