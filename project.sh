@@ -33,8 +33,10 @@ case "${1:-}" in
     out=$(mktemp)
     set +e
     # To a file, not a pipe: a stand-in left running by a failed test must not hold the output open.
-    mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow > "$out" 2>&1
+    # A test that hangs is named after two minutes (tests/xunit.runner.json) and ends the run after 15.
+    timeout 900 mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow -diagnostics > "$out" 2>&1
     rc=$?
+    [ "$rc" -ne 124 ] || echo "the tests did not end within 15 minutes" >> "$out"
     cat "$out"
     set -e
     sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" |

@@ -70,7 +70,9 @@ Public Class UpdateTests
     End Sub
 
     ''' <summary>Clicks Update in the main window, as a user does once the meter shows as connected, and
-    ''' hands the wizard's topmost dialog to Act every 100 ms until the wizard has ended.</summary>
+    ''' hands the wizard's topmost dialog to Act every 100 ms until the wizard has ended. Any other dialog
+    ''' (a message box), or a wizard still open after a minute, fails the test, and each dialog left open
+    ''' is then cancelled, so that the wizard ends.</summary>
     Private Sub RunWizard(Act As Action(Of Form))
         Dim Main = TestProgram.MainForm()
         Dim Failure As Exception = Nothing
@@ -84,14 +86,23 @@ Public Class UpdateTests
         Using Ticker As New Timer With {.Interval = 100}
             AddHandler Ticker.Tick, Sub()
                                         Dim Top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Visible AndAlso F IsNot Main)
-                                        If Top Is Nothing OrElse Failure IsNot Nothing Then Return
+                                        If Top Is Nothing Then Return
                                         Try
-                                            Act(Top)
+                                            If Failure Is Nothing Then
+                                                If Not {GetType(frm_Update1), GetType(frm_Update2), GetType(frm_Update3), GetType(frm_Update4), GetType(frm_ProxySetting)}.Contains(Top.GetType()) Then
+                                                    ' Mono's message box keeps its text in a field, not in a control.
+                                                    Throw New Exception("unexpected dialog """ & Top.Text & """: " & Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(Top) & " " & String.Join(" | ", Top.Controls.Cast(Of Control).Select(Function(C) C.Text)))
+                                                End If
+                                                If Now > Deadline Then Throw New TimeoutException("the wizard is still open on " & Top.Name)
+                                                Act(Top)
+                                                Return
+                                            End If
                                         Catch ex As Exception
                                             Failure = ex
-                                            Top.DialogResult = DialogResult.Cancel
                                         End Try
+                                        Top.DialogResult = DialogResult.Cancel
                                     End Sub
+            Deadline = Now.AddMinutes(1)
             Ticker.Start()
             Main.Button_Update.PerformClick()
         End Using
