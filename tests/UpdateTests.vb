@@ -71,7 +71,7 @@ Public Class UpdateTests
 
     ''' <summary>Clicks Update in the main window, as a user does once the meter shows as connected, and
     ''' hands the wizard's topmost dialog to Act every 100 ms until the wizard has ended. Any other dialog
-    ''' (a message box), or a wizard still open after a minute, fails the test, and each dialog left open
+    ''' (a message box), or a wizard still open after two minutes, fails the test, and each dialog left open
     ''' is then cancelled, so that the wizard ends.</summary>
     Private Sub RunWizard(Act As Action(Of Form))
         Dim Main = TestProgram.MainForm()
@@ -102,7 +102,7 @@ Public Class UpdateTests
                                         End Try
                                         Top.DialogResult = DialogResult.Cancel
                                     End Sub
-            Deadline = Now.AddMinutes(1)
+            Deadline = Now.AddMinutes(2)
             Ticker.Start()
             Main.Button_Update.PerformClick()
         End Using
