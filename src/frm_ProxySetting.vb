@@ -103,7 +103,7 @@ Public Class frm_ProxySetting
     Private Sub Text_Port_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_Port.TextChanged
         Dim Enable As Boolean = True
         If Me.Combo_ProxyType.SelectedIndex = 2 Then
-            If Check_ProxyPort(Me.Text_Port.Text) = -1 Then
+            If Check_ProxyAddress(Me.Text_Address.Text) = False Or Check_ProxyPort(Me.Text_Port.Text) = -1 Then
                 Enable = False
             End If
         End If

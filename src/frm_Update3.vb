@@ -10,8 +10,8 @@ Public Class frm_Update3
         With UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE)
             Call UpdateCheck(UPDATE_ITEM.ITEM_FIRMWARE)
             Me.Label_FWNowVer.Text = .BeforeVersion
-            ' AfterVersion must have at least two characters, or Substring throws during Load.
-            Me.Label_FWNeoVer.Text = "**" & .AfterVersion.Substring(2)
+            ' The first two characters are hidden; an empty or shorter AfterVersion shows "**" only.
+            Me.Label_FWNeoVer.Text = "**" & Mid(.AfterVersion, 3)
             ' An item that needs no update is shown unchecked and cannot be selected. Checking a
             ' box here raises CheckedChanged, which writes UpdateReq.
             Me.Check_FW.Enabled = IIf(.Update = UPDATE_INF.UPDATE_FALSE, False, True)
@@ -157,6 +157,10 @@ Public Class frm_Update3
                     AfterDecision = AfterDecision.Replace("-", "")
                     AfterDecision = AfterDecision.Replace(",", "")
 
+                    ' The shorter digit string is padded with zeros on the right, so 2.0 against
+                    ' 1.10 compares 200 with 110.
+                    BeforeDecision = BeforeDecision.PadRight(AfterDecision.Length, "0"c)
+                    AfterDecision = AfterDecision.PadRight(BeforeDecision.Length, "0"c)
 
                     ' The digit strings are compared as whole integers, so 102 < 110 marks the
                     ' item for update.

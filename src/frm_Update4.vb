@@ -298,9 +298,13 @@ Public Class frm_Update4
 
                     Dim procCom As Process = Nothing
                     procCom = Process.Start(.CopyFileName)
-                    procCom.WaitForExit()
-                    procCom.Close()
-                    procCom.Dispose()
+                    ' A viewer that is already running takes the document in its own process and
+                    ' no process is returned.
+                    If procCom IsNot Nothing Then
+                        procCom.WaitForExit()
+                        procCom.Close()
+                        procCom.Dispose()
+                    End If
 
                     Progress_Update.Value = 100
                     Label_SetCount.Text = Progress_Update.Value.ToString & "%"
@@ -380,7 +384,13 @@ Public Class frm_Update4
             End Select
         End With
 
-        Dim webResponse As HttpWebResponse = request.GetResponse()
+        Dim webResponse As HttpWebResponse
+        Try
+            webResponse = request.GetResponse()
+        Catch ex As Exception
+            MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
         Dim resStream As Stream = webResponse.GetResponseStream()
         Dim GetLen As Integer = 0
         Dim ReadLen As Integer
@@ -409,7 +419,7 @@ Public Class frm_Update4
                     GetLen += ReadLen
                 End If
 
-                Progress_FileGet.Value = (GetLen / FileSize) * 100
+                Progress_FileGet.Value = IIf(GetLen < FileSize, (GetLen / FileSize) * 100, 100)
                 Label_GetCount.Text = Progress_FileGet.Value.ToString & "%"
 
                 If CancelFlag = True Then
@@ -579,6 +589,7 @@ SkipEnd:
                 Next
             Catch ex As Exception
                 MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                bRet = False
             Finally
             End Try
 

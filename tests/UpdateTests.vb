@@ -70,10 +70,10 @@ Public Class UpdateTests
     End Sub
 
     ''' <summary>Clicks Update in the main window, as a user does once the meter shows as connected, and
-    ''' hands the wizard's topmost dialog to Act every 100 ms until the wizard has ended. Any other dialog
-    ''' (a message box), or a wizard still open after two minutes, fails the test, and each dialog left open
-    ''' is then cancelled, so that the wizard ends.</summary>
-    Private Sub RunWizard(Act As Action(Of Form))
+    ''' hands the wizard's topmost dialog to Act every 100 ms until the wizard has ended. A message box is
+    ''' answered OK and its text added to Boxes, if given; any other dialog, or a wizard still open after two
+    ''' minutes, fails the test, and each dialog left open is then cancelled, so that the wizard ends.</summary>
+    Private Sub RunWizard(Act As Action(Of Form), Optional Boxes As List(Of String) = Nothing)
         Dim Main = TestProgram.MainForm()
         Dim Failure As Exception = Nothing
         Assert.Equal(frm_Main.USBCONNECT_TYPE.USB_CONNECT_IDLE, Main.USB_ConnectCheck(True))
@@ -89,6 +89,11 @@ Public Class UpdateTests
                                         If Top Is Nothing Then Return
                                         Try
                                             If Failure Is Nothing Then
+                                                If Boxes IsNot Nothing AndAlso Top.GetType().Name = "MessageBoxForm" Then
+                                                    Boxes.Add(CStr(Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Top)))
+                                                    Top.DialogResult = DialogResult.OK
+                                                    Return
+                                                End If
                                                 If Not {GetType(frm_Update1), GetType(frm_Update2), GetType(frm_Update3), GetType(frm_Update4), GetType(frm_ProxySetting)}.Contains(Top.GetType()) Then
                                                     ' Mono's message box keeps its text in a field, not in a control.
                                                     Throw New Exception("unexpected dialog """ & Top.Text & """: " & Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(Top) & " " & String.Join(" | ", Top.Controls.Cast(Of Control).Select(Function(C) C.Text)))
@@ -142,6 +147,8 @@ Public Class UpdateTests
                           OkStates.Add(Proxy.Button_OK.Enabled)
                           Proxy.Text_Address.Text = "proxy example"
                           OkStates.Add(Proxy.Button_OK.Enabled)
+                          Proxy.Text_Port.Text = "8081"
+                          OkStates.Add(Proxy.Button_OK.Enabled)
                           Proxy.Text_Address.Text = "proxy.example"
                           Proxy.Text_Port.Text = "70000"
                           OkStates.Add(Proxy.Button_OK.Enabled)
@@ -171,7 +178,7 @@ Public Class UpdateTests
                           Click(Page2.Button_TurnBack)
                       End If
                   End Sub)
-        Assert.Equal({True, False, False, True}, OkStates)
+        Assert.Equal({True, False, False, False, True}, OkStates)
         Assert.Equal(Texts.ReString_UpdateMsg13 & "|False", Step2)
     End Sub
 
@@ -199,8 +206,9 @@ Public Class UpdateTests
         Assert.Equal("1.01", UpdateInfor(UPDATE_ITEM.ITEM_UTILITY).AfterVersion)
     End Sub
 
-    <Fact>
-    Public Sub Step3_OffersOnlyNewerVersions()
+    ''' <summary>Goes through pages 1 and 2 and gives what page 3 shows: the offered firmware, then each box's
+    ''' Enabled and Checked after the versions of its row, and whether Next is enabled.</summary>
+    Private Function ShownOnPage3() As String()
         Dim Seen As String() = Nothing
         RunWizard(Sub(F)
                       If TypeOf F Is frm_Update1 Then Click(CType(F, frm_Update1).Button_Next)
@@ -214,12 +222,26 @@ Public Class UpdateTests
                           Click(Page3.Button_Cancel)
                       End If
                   End Sub)
-        Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, Seen)
+        Return Seen
+    End Function
+
+    <Fact>
+    Public Sub Step3_OffersOnlyNewerVersions()
+        Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, ShownOnPage3())
+        ' No firmware listed, as the program finds it at its start; the utility installed as 2.0 is newer than
+        ' the offered 1.01, which has more digits.
+        Dim List = Path.Combine(Folder, "UpdateInformation.txt")
+        File.WriteAllText(List, Regex.Replace(File.ReadAllText(List), "Firmware,[^\r\n]*\r\n", ""))
+        UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).AfterVersion = Nothing
+        Using Key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(If(Environment.Is64BitOperatingSystem, "SOFTWARE\WOW6432Node\", "SOFTWARE\") & "SYVOZA JALNEVO, INC.\CL-70F\Utility")
+            Key.SetValue("Version", "2.0")
+        End Using
+        Assert.Equal({"**", "False,False", "1.00>1.01", "True,True", "2.0>1.01", "False,False", "True"}, ShownOnPage3())
     End Sub
 
     ''' <summary>Goes through pages 1 to 3, unticking on page 3 the boxes that Untick names, and returns the
     ''' message that page 4 shows once OK is enabled. OnPage4, if given, runs at every poll of page 4.</summary>
-    Private Function RunUpdate(Untick As Func(Of frm_Update3, CheckBox()), Optional OnPage4 As Action = Nothing) As String
+    Private Function RunUpdate(Untick As Func(Of frm_Update3, CheckBox()), Optional OnPage4 As Action = Nothing, Optional Boxes As List(Of String) = Nothing) As String
         Dim Unticked = False
         Dim Done As String = Nothing
         RunWizard(Sub(F)
@@ -241,7 +263,7 @@ Public Class UpdateTests
                               Click(Page4.Button_OK)
                           End If
                       End If
-                  End Sub)
+                  End Sub, Boxes)
         Return Done
     End Function
 
@@ -259,6 +281,28 @@ Public Class UpdateTests
         Assert.Equal(0, USBCtr.CommandCtr_String("FV", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL))
         Assert.Equal((Sum And &HFFFF).ToString("X4"), USBCtr.Binary2String(Response).Replace(ControlChars.NullChar, "").Substring(11, 4))
         Assert.Contains("," & (Sum And &HFFFF).ToString("X4") & ",", File.ReadAllText(Path.Combine(Folder, "UpdateInformation.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Step4_StopsWhenTheDownloadOrARecordFails()
+        Dim Served = Path.Combine(Folder, "Firmware", "01-03-00", "CL-70F_Firmware.txt")
+        Dim Records = File.ReadAllLines(Served).ToList()
+        Dim Boxes As New List(Of String)
+        ' The firmware is gone from the server by the time page 4 downloads it.
+        Assert.Equal(Texts.ReString_UpdateMsg19, RunUpdate(Function(P)
+                                                              File.Delete(Served)
+                                                              Return {P.Check_Manual, P.Check_Utility}
+                                                          End Function, Boxes:=Boxes))
+        Assert.Contains("404", Boxes.Single())
+        ' A record that is not hex, after one that the meter took.
+        Records.Insert(4, "UPZZ")
+        File.WriteAllText(Served, String.Join(vbCrLf, Records) & vbCrLf)
+        Dim List = Path.Combine(Folder, "UpdateInformation.txt")
+        File.WriteAllText(List, Regex.Replace(File.ReadAllText(List), "(CL-70F_Firmware\.txt),\d+", "$1," & New FileInfo(Served).Length))
+        Boxes.Clear()
+        Assert.Equal(Texts.ReString_UpdateMsg19, RunUpdate(Function(P) {P.Check_Manual, P.Check_Utility}, Boxes:=Boxes))
+        Assert.Single(Boxes)
+        Assert.Equal(2, File.ReadAllLines(Meter.StatePath & ".firmware").Count(Function(L) L <> ""))
     End Sub
 
     <Fact>
