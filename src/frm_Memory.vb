@@ -191,7 +191,7 @@ Public Class frm_Memory
         ' SelectedItems and SelectedIndices are both in ascending index order, so item 0 and index
         ' 0 are the same reading. Preview is only enabled with one selected.
         MonitorValue.Title = ListBox_LinkValue.SelectedItems.Item(0).ToString
-        Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndices(0) + 1))
+        If (Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndices(0) + 1)) = False) Then Exit Sub
 
         Dim Monitor As New frm_Monitor
 
@@ -324,8 +324,8 @@ Public Class frm_Memory
                     MonitorValue.Title = ListBox_LinkValue.SelectedItems.Item(ListCount).ToString
                     ' Must run before Save_MemoryValue, which takes DegType and the chart data
                     ' from the MonitorValue just read.
-                    Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndices(ListCount) + 1))
-                    ' The first failed file stops the export, and readings after it are not saved.
+                    If (Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndices(ListCount) + 1)) = False) Then Exit For
+                    ' The first failed read or file stops the export, and readings after it are not saved.
                     ' The bar stays at the count already done, and the chosen folder is still
                     ' remembered.
                     If (Save_MemoryValue(.SelectedPath, MonitorValue.Title, MonitorValue.DegType) = False) Then Exit For
@@ -518,9 +518,10 @@ Public Class frm_Memory
 
     ''' <summary>
     ''' Reads one reading into MonitorValue. GA returns its stored address, MR with that address
-    ''' returns the record, and the record is decoded by fixed character offsets.
+    ''' returns the record, and the record is decoded by fixed character offsets. False when a
+    ''' command failed.
     ''' </summary>
-    Private Sub Get_MemoryValue(ByVal TitleID As Integer, ByVal LinkID As Integer)
+    Private Function Get_MemoryValue(ByVal TitleID As Integer, ByVal LinkID As Integer) As Boolean
         Dim Sequence As Integer = 0             '制御順序番号
         Dim CommRc As Long = 0&                 '復帰信号
         Dim DataCount As Integer
@@ -640,7 +641,8 @@ Public Class frm_Memory
             If (CommRc = 0) Then Sequence += 1 Else Sequence = 3
         Loop
 
-    End Sub
+        Return (CommRc = 0)
+    End Function
 
     ''' <summary>
     ''' Writes the CSV, then each checked chart, to SavePath\SaveFile plus a suffix. The first
@@ -872,7 +874,7 @@ Public Class frm_Memory
                 TextAll &= My.Resources.MyResources.ReString_ViewAngle & " [" & My.Resources.MyResources.ReString_ViewAngle_Unit & "]" & Separator & IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10") & vbCrLf
                 ' Above 2300000 K the temperature, Δuv and all CRI rows are written as "---".
                 If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
-                    TextAll &= " [K]" & Separator & "---" & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & "---" & vbCrLf
                 Else
                     If (IsAmbient_MonitorValue() = True) Then
                         TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0) & vbCrLf

@@ -152,8 +152,10 @@ Public Class frm_MemorySelect
 
     Private Sub Button_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_OK.Click
         ' The values are read before the form closes, so PresetValue is filled by the time
-        ' ShowDialog returns.
-        Call Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndex + 1))
+        ' ShowDialog returns. A failed read returns Cancel, so the caller keeps its preset.
+        If Get_MemoryValue((ListBox_Title.SelectedIndex + 1), (ListBox_LinkValue.SelectedIndex + 1)) = False Then
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        End If
         Call Me.Close()
     End Sub
 
@@ -173,7 +175,7 @@ Public Class frm_MemorySelect
 
     End Sub
 
-    Private Sub Get_MemoryValue(ByVal TitleID As Integer, ByVal LinkID As Integer)
+    Private Function Get_MemoryValue(ByVal TitleID As Integer, ByVal LinkID As Integer) As Boolean
         Dim Index As Integer
         Dim SpectralCount As Integer
         Dim PeakValue As Single
@@ -259,7 +261,8 @@ Public Class frm_MemorySelect
             End If
         Loop Until Index >= 3
 
-    End Sub
+        Return (ReturnCode = 0)
+    End Function
 
 
 End Class

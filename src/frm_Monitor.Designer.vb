@@ -1150,7 +1150,7 @@ Partial Class frm_Monitor
         '
         Me.TableLayoutPanel_C7000.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.TableLayoutPanel_C7000, "TableLayoutPanel_C7000")
-        Me.TableLayoutPanel_C7000.Controls.Add(Me.Label_C7000PPFD, 2, 3)
+        Me.TableLayoutPanel_C7000.Controls.Add(Me.Label_C7000PPFD, 3, 3)
         Me.TableLayoutPanel_C7000.Controls.Add(Me.Label_C7000sz, 4, 5)
         Me.TableLayoutPanel_C7000.Controls.Add(Me.Label_C7000Fc, 3, 2)
         Me.TableLayoutPanel_C7000.Controls.Add(Me.Label_C7000Title, 0, 0)

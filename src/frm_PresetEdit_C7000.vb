@@ -431,7 +431,7 @@ Public Class frm_PresetEdit_C7000
             If (PresetValue.Tcp.Tcp < 2300000.0F) Then
                 TextBox_Tcp.Text = StringConvert(PresetValue.Tcp.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "")
                 TextBox_Duv.Text = StringConvert(PresetValue.Tcp.Delta_uv, -0.1F, +0.1F, 4, "")
-                TextBox_Y.Text = StringConvert(PresetValue.TristimulusValue.Y_Value, 0, 1000000, 4, "")
+                TextBox_Y.Text = StringConvert(PresetValue.TristimulusValue.Y_Value, 0, 200000, 4, "")
             Else
                 TextBox_Tcp.Text = "---"
                 TextBox_Duv.Text = "---"

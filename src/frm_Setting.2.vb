@@ -61,10 +61,6 @@ Partial Public Class frm_Setting
             AddHandler Button_Edit_C7000(lcnt).Click, AddressOf Button_Edit_C7000_Click
             Button_Edit_C7000(lcnt).Tag = lcnt
 
-            ''プリセット選択コンボボックスSleec変更イベント設定
-            AddHandler Combo_PresetSelect_C7000(lcnt).SelectedIndexChanged, AddressOf Combo_PresetSelect_C7000_SelectedIndexChanged
-            Combo_PresetSelect_C7000(lcnt).Tag = lcnt
-
         Next
 
 

@@ -41,21 +41,6 @@ Public Class MemoryTests
         FromMainWindow(TestProgram.MainForm().Button_Memory, Inspect)
     End Sub
 
-    ''' <summary>Clicks Button and answers the message box it asks with Yes.</summary>
-    Private Shared Sub ClickYes(Button As Button)
-        Using Poll As New Timer With {.Interval = 50}
-            AddHandler Poll.Tick,
-                Sub()
-                    Dim Box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(F) F.Visible AndAlso F.GetType().Name = "MessageBoxForm")
-                    If Box Is Nothing Then Return
-                    Poll.Stop()
-                    Box.DialogResult = DialogResult.Yes
-                End Sub
-            Poll.Start()
-            Button.PerformClick()
-        End Using
-    End Sub
-
     Private Shared Function Items(List As ListBox) As String()
         Return List.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
     End Function
@@ -94,7 +79,7 @@ Public Class MemoryTests
             InMemory(Meter,
                 Sub(Memory)
                     Memory.ListBox_Title.SelectedIndex = 1
-                    ClickYes(Memory.Button_TitleDelete)
+                    ClickAnswering(Memory.Button_TitleDelete, DialogResult.Yes)
                     Assert.Equal({"LIVING", "STAGE"}, Items(Memory.ListBox_Title))
                     Assert.DoesNotContain("name = DESK", File.ReadAllText(Meter.StatePath))
                     Memory.ListBox_Title.SelectedIndex = 1
@@ -110,12 +95,12 @@ Public Class MemoryTests
                 Sub(Memory)
                     Memory.ListBox_Title.SelectedIndex = 0
                     Memory.ListBox_LinkValue.SelectedIndex = 1
-                    ClickYes(Memory.Button_ValueDelete)
+                    ClickAnswering(Memory.Button_ValueDelete, DialogResult.Yes)
                     Assert.Equal({"LIVING_001_02°_5600K", "LIVING_002_02°_---K"}, Items(Memory.ListBox_LinkValue))
                     Assert.DoesNotContain("address = 0012", File.ReadAllText(Meter.StatePath))
                     Memory.ListBox_Title.SelectedIndex = 1
                     Memory.ListBox_LinkValue.SelectedIndex = 0
-                    ClickYes(Memory.Button_ValueDelete)
+                    ClickAnswering(Memory.Button_ValueDelete, DialogResult.Yes)
                     Assert.Equal({"LIVING", "STAGE"}, Items(Memory.ListBox_Title))
                     Assert.Empty(Memory.ListBox_LinkValue.Items)
                     Assert.DoesNotContain("name = DESK", File.ReadAllText(Meter.StatePath))
@@ -164,6 +149,32 @@ Public Class MemoryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Preview_OfAReadingTheMeterNoLongerHolds_ShowsTheErrorAndNoMonitor()
+        Using Meter As New MeterStandIn()
+            InMemory(Meter,
+                Sub(Memory)
+                    Memory.ListBox_Title.SelectedIndex = 0
+                    Memory.ListBox_LinkValue.SelectedIndex = 2
+                    ' The meter loses LIVING's third reading after the list was read, so GA fails for it.
+                    File.WriteAllText(Meter.StatePath, Regex.Replace(File.ReadAllText(Meter.StatePath), "\[reading\]\naddress = 0013\n[^\[]*", ""))
+                    Dim Monitors = 0
+                    Using Poll As New Timer With {.Interval = 50}
+                        AddHandler Poll.Tick,
+                            Sub()
+                                For Each Monitor In Application.OpenForms.OfType(Of frm_Monitor)().Where(Function(F) F.Visible).ToList()
+                                    Monitors += 1
+                                    Monitor.Close()
+                                Next
+                            End Sub
+                        Poll.Start()
+                        Assert.Contains("Command=GA0001,0003", ClickAnswering(Memory.Button_Preview, DialogResult.OK))
+                    End Using
+                    Assert.Equal(0, Monitors)
+                End Sub)
+        End Using
+    End Sub
+
     ''' <summary>The value written after Label in the CSV (lines "label,value").</summary>
     Private Shared Function Csv(Lines As String(), Label As String) As Double
         Return Double.Parse(Lines.Single(Function(l) l.StartsWith(Label & ",")).Substring(Label.Length + 1), Inv)
@@ -191,6 +202,12 @@ Public Class MemoryTests
                             Private_("Get_MemoryValue").Invoke(Memory, {Memory.ListBox_Title.SelectedIndex + 1, Memory.ListBox_LinkValue.SelectedIndices(i) + 1})
                             Assert.True(CBool(Private_("Save_MemoryValue").Invoke(Memory, {Folder, MonitorValue.Title, MonitorValue.DegType})))
                         Next
+                        ' The third reading is above the cut-off: its temperature row keeps its label.
+                        Dim Third = Path.Combine(Folder, "third.csv")
+                        Private_("Get_MemoryValue").Invoke(Memory, {1, 3})
+                        Private_("Save_MemoryValueCSV").Invoke(Memory, {Third})
+                        Assert.Contains(Texts.ReString_Tcp & " [K],---", File.ReadAllLines(Third))
+                        File.Delete(Third)
                     End Sub)
                 Dim Written = Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal)
                 Assert.Equal({"LIVING_001_02°_5600K.csv", "LIVING_001_02°_5600K_CIE1931.png", "LIVING_001_02°_5600K_CIE1976.png",

@@ -40,6 +40,25 @@ Public Module TestProgram
         Assert.True(Shown, GetType(T).Name & " was never shown")
     End Sub
 
+    ''' <summary>Clicks Button and answers the message box that it shows with Answer; gives the box's text.</summary>
+    Public Function ClickAnswering(Button As Button, Answer As DialogResult) As String
+        Dim Text As String = Nothing
+        Using Poll As New Timer With {.Interval = 50}
+            AddHandler Poll.Tick,
+                Sub()
+                    Dim Box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(F) F.Visible AndAlso F.GetType().Name = "MessageBoxForm")
+                    If Box Is Nothing Then Return
+                    Poll.Stop()
+                    ' Mono's message box keeps its text in a field, not in a control.
+                    Text = CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Box))
+                    Box.DialogResult = Answer
+                End Sub
+            Poll.Start()
+            Button.PerformClick()
+        End Using
+        Return Text
+    End Function
+
     ''' <summary>Clicks Button of the main window once the meter answers as idle, as a user does:
     ''' WorkButton_Click sends RT1, MN, SAr and FTr, then shows its dialog T, which Act gets while it is shown.</summary>
     Public Sub FromMainWindow(Of T As Form)(Button As Button, Act As Action(Of T))
