@@ -48,7 +48,7 @@ Public Class Class_USBCtr
     End Structure
 
     ''' <summary>
-    ''' NONE_DEVICE means no handle has been opened yet.
+    ''' NONE_DEVICE means no handle is open.
     ''' </summary>
     Private DeviceID As Integer = NONE_DEVICE
     Private TergetDriver As Integer = TERGET_DRIVER
@@ -103,6 +103,7 @@ Public Class Class_USBCtr
             ' Any open handle is closed before opening again. In close mode this close status is
             ' what gets returned.
             RetStatus = SkCommIo_CloseDevice(DeviceID)
+            DeviceID = NONE_DEVICE
         End If
         If USBCtrType = DEVICECTR_TYPE.DEVICE_OPEN Then
             '===================================================================

@@ -143,7 +143,6 @@ Public Class frm_Main
 
         If System.IO.File.Exists(ManualFileName) Then
             System.Diagnostics.Process.Start(ManualFileName)
-            System.Diagnostics.Process.Start(ManualFileName)
         End If
     End Sub
 
@@ -421,7 +420,7 @@ Public Class frm_Main
         Next
 
         PrevCMF = CMF(0, 0)
-        CurrentCMF = CMF(0, CMFCount - 1)
+        CurrentCMF = CMF(0, CMFCount)
         XValue = CurrentCMF.x - PrevCMF.x
         If 0 <> XValue Then
             PurePurples(0).a = (CurrentCMF.y - PrevCMF.y) / XValue
@@ -429,6 +428,17 @@ Public Class frm_Main
         Else
             PurePurples(0).a = CurrentCMF.y - PrevCMF.y
             PurePurples(0).b = CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y
+        End If
+
+        PrevCMF = CMF(1, 0)
+        CurrentCMF = CMF(1, CMFCount)
+        XValue = CurrentCMF.x - PrevCMF.x
+        If 0 <> XValue Then
+            PurePurples(1).a = (CurrentCMF.y - PrevCMF.y) / XValue
+            PurePurples(1).b = (CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y) / XValue
+        Else
+            PurePurples(1).a = CurrentCMF.y - PrevCMF.y
+            PurePurples(1).b = CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y
         End If
     End Sub
 
@@ -704,6 +714,7 @@ Public Class frm_Main
                             Case System.Windows.Forms.DialogResult.No
                                 UpdateWork -= 1
                             Case System.Windows.Forms.DialogResult.Cancel
+                                Update1Dlg.Dispose()
                                 Exit While
                         End Select
                         Update1Dlg.Dispose()
@@ -716,6 +727,7 @@ Public Class frm_Main
                             Case System.Windows.Forms.DialogResult.No
                                 UpdateWork -= 1
                             Case System.Windows.Forms.DialogResult.Cancel
+                                Update2Dlg.Dispose()
                                 Exit While
                         End Select
                         Update2Dlg.Dispose()
@@ -728,6 +740,7 @@ Public Class frm_Main
                             Case System.Windows.Forms.DialogResult.No
                                 UpdateWork -= 1
                             Case System.Windows.Forms.DialogResult.Cancel
+                                Update3Dlg.Dispose()
                                 Exit While
                         End Select
                         Update3Dlg.Dispose()

@@ -936,8 +936,8 @@ Public Module mdl_Global
     Public Function Check_ProxyPort(ByVal ProxyPortString As String) As Integer
         ' Returns the port, with 0 to 65535 accepted including 0, or PROXY_PORT_ERR_CODE (-1).
         ' Callers must test for -1, not for zero.
-        If IsNumeric(ProxyPortString) Then
-            Dim intPort As Integer = Integer.Parse(ProxyPortString)
+        Dim intPort As Integer
+        If Integer.TryParse(ProxyPortString, intPort) Then
             If (intPort < PROXY_PORTNUMBER_MIN) Or (intPort > PROXY_PORTNUMBER_MAX) Then
                 intPort = PROXY_PORT_ERR_CODE
             End If
@@ -1059,7 +1059,7 @@ Public Module mdl_Global
                 Calcul_DominantWaveLength(DegType, PresetValue)
 
             ElseIf (PresetValue.Tcp.Tcp < LIMITO_LOW_CCT_AMBIENT_C700) _
-                Or (PresetValue.Tcp.Delta_uv < -0.3) Then  'STEP-2:
+                Or (PresetValue.Tcp.Delta_uv < LIMITO_LOW_DUV) Then  'STEP-2:
                 PresetValue.Tcp.Tcp = 0
                 PresetValue.Tcp.Delta_uv = -2
                 PresetValue.CIE1960.u_Value = -2
@@ -1210,8 +1210,10 @@ Public Module mdl_Global
                     PresetValue.DominantWL.ExcitationPurity = Calcul_ExcitationPurity(ControlPoint, SamplePoint, CrossPoint(0))
                     If TempStatus = CHK_CODE.IN_SIDE Then 'minus
                         ' A negative λd reports the complementary wavelength. LIMITO_LOW_DWL is
-                        ' -780 so that it still displays.
+                        ' -780 so that it still displays. Purity is then measured toward the
+                        ' purple line, which lies on the sample's side.
                         PresetValue.DominantWL.DWL = PresetValue.DominantWL.DWL * -1
+                        PresetValue.DominantWL.ExcitationPurity = Calcul_ExcitationPurity(ControlPoint, SamplePoint, CrossPoint(2))
                     End If
                 Case 2 '2 Cross Point
                     ' Crossings are stored in table order. The sample's side of the white point
