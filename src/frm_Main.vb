@@ -419,27 +419,18 @@ Public Class frm_Main
             End If
         Next
 
-        PrevCMF = CMF(0, 0)
-        CurrentCMF = CMF(0, CMFCount)
-        XValue = CurrentCMF.x - PrevCMF.x
-        If 0 <> XValue Then
-            PurePurples(0).a = (CurrentCMF.y - PrevCMF.y) / XValue
-            PurePurples(0).b = (CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y) / XValue
-        Else
-            PurePurples(0).a = CurrentCMF.y - PrevCMF.y
-            PurePurples(0).b = CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y
-        End If
-
-        PrevCMF = CMF(1, 0)
-        CurrentCMF = CMF(1, CMFCount)
-        XValue = CurrentCMF.x - PrevCMF.x
-        If 0 <> XValue Then
-            PurePurples(1).a = (CurrentCMF.y - PrevCMF.y) / XValue
-            PurePurples(1).b = (CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y) / XValue
-        Else
-            PurePurples(1).a = CurrentCMF.y - PrevCMF.y
-            PurePurples(1).b = CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y
-        End If
+        For DegIndex As Integer = 0 To 1
+            PrevCMF = CMF(DegIndex, 0)
+            CurrentCMF = CMF(DegIndex, CMFCount)
+            XValue = CurrentCMF.x - PrevCMF.x
+            If 0 <> XValue Then
+                PurePurples(DegIndex).a = (CurrentCMF.y - PrevCMF.y) / XValue
+                PurePurples(DegIndex).b = (CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y) / XValue
+            Else
+                PurePurples(DegIndex).a = CurrentCMF.y - PrevCMF.y
+                PurePurples(DegIndex).b = CurrentCMF.x * PrevCMF.y - PrevCMF.x * CurrentCMF.y
+            End If
+        Next
     End Sub
 
     Public Sub Get_BlackBodyRadiationValue()

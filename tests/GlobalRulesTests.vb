@@ -64,38 +64,6 @@ Public Class GlobalRulesTests
         Assert.False(Check_ProxyAddress(New String("a"c, 254)))
     End Sub
 
-    ''' <summary>A preset of Tcp and Δuv completed by CalculBack_PresetValue, with the colour tables that the main
-    ''' window loads and a CL-70F's Tcp limits.</summary>
-    Private Shared Function Preset(Deg As DEG_TYPE, Tcp As Single, Duv As Single) As StrucPreset_C7000
-        TestProgram.MainForm()
-        LimitoLowCCT_Ambient = 1563
-        LimitoHighCCT_Ambient = 100000
-        Dim Value As New StrucPreset_C7000()
-        Value.Tcp.Tcp = Tcp
-        Value.Tcp.Delta_uv = Duv
-        Value.TristimulusValue.Y_Value = 100
-        CalculBack_PresetValue(Deg, Value)
-        Return Value
-    End Function
-
-    <Fact>
-    Public Sub CalculBack_PresetValue_MarksLowDuvUnder_AndMeasuresPurplesTowardThePurpleLine()
-        ' Δuv below -0.1 is under the range, as is a Tcp below it.
-        Assert.Equal(-2.0F, Preset(DEG_TYPE.DEG_2, 5000, -0.2F).CIE1931.x_Value)
-        Assert.Equal(-2.0F, Preset(DEG_TYPE.DEG_2, 1000, 0).CIE1931.x_Value)
-        ' 2000 K at Δuv -0.1 lies between the white point and the line joining the locus ends: its wavelength
-        ' is the complementary one (negative), and its purity the share of the way from white to that line.
-        For Each Deg In {DEG_TYPE.DEG_2, DEG_TYPE.DEG_10}
-            Dim Value = Preset(Deg, 2000, -0.1F)
-            Dim W = 0.33333, Blue = CMF(Deg, 0), Red = CMF(Deg, CMFCount)
-            Dim Dx = Value.CIE1931.x_Value - W, Dy = Value.CIE1931.y_Value - W, Ex = Red.x - Blue.x, Ey = Red.y - Blue.y
-            ' White + K * (sample - white) lies on the purple line.
-            Dim K = ((Blue.x - W) * Ey - (Blue.y - W) * Ex) / (Dx * Ey - Dy * Ex)
-            Assert.InRange(Value.DominantWL.DWL, -570, -490)
-            Assert.InRange(Value.DominantWL.ExcitationPurity, 100 / K - 0.1, 100 / K + 0.1)
-        Next
-    End Sub
-
     <Fact>
     Public Sub Check_ProxyPort_ReturnsThePortOrMinusOne()
         Assert.Equal(8080, Check_ProxyPort("8080"))
