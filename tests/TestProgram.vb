@@ -40,6 +40,11 @@ Public Module TestProgram
         Assert.True(Shown, GetType(T).Name & " was never shown")
     End Sub
 
+    ''' <summary>The text of a message box; Mono's keeps it in a field, not in a control. Nothing for another form.</summary>
+    Public Function BoxText(Box As Form) As String
+        Return CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(Box))
+    End Function
+
     ''' <summary>Clicks Button and answers the message box that it shows with Answer; gives the box's text.</summary>
     Public Function ClickAnswering(Button As Button, Answer As DialogResult) As String
         Dim Text As String = Nothing
@@ -49,8 +54,7 @@ Public Module TestProgram
                     Dim Box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(F) F.Visible AndAlso F.GetType().Name = "MessageBoxForm")
                     If Box Is Nothing Then Return
                     Poll.Stop()
-                    ' Mono's message box keeps its text in a field, not in a control.
-                    Text = CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Box))
+                    Text = BoxText(Box)
                     Box.DialogResult = Answer
                 End Sub
             Poll.Start()

@@ -90,13 +90,12 @@ Public Class UpdateTests
                                         Try
                                             If Failure Is Nothing Then
                                                 If Boxes IsNot Nothing AndAlso Top.GetType().Name = "MessageBoxForm" Then
-                                                    Boxes.Add(CStr(Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Top)))
+                                                    Boxes.Add(BoxText(Top))
                                                     Top.DialogResult = DialogResult.OK
                                                     Return
                                                 End If
                                                 If Not {GetType(frm_Update1), GetType(frm_Update2), GetType(frm_Update3), GetType(frm_Update4), GetType(frm_ProxySetting)}.Contains(Top.GetType()) Then
-                                                    ' Mono's message box keeps its text in a field, not in a control.
-                                                    Throw New Exception("unexpected dialog """ & Top.Text & """: " & Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(Top) & " " & String.Join(" | ", Top.Controls.Cast(Of Control).Select(Function(C) C.Text)))
+                                                    Throw New Exception("unexpected dialog """ & Top.Text & """: " & BoxText(Top) & " " & String.Join(" | ", Top.Controls.Cast(Of Control).Select(Function(C) C.Text)))
                                                 End If
                                                 If Now > Deadline Then Throw New TimeoutException("the wizard is still open on " & Top.Name)
                                                 Act(Top)
