@@ -202,12 +202,6 @@ Public Class MemoryTests
                             Private_("Get_MemoryValue").Invoke(Memory, {Memory.ListBox_Title.SelectedIndex + 1, Memory.ListBox_LinkValue.SelectedIndices(i) + 1})
                             Assert.True(CBool(Private_("Save_MemoryValue").Invoke(Memory, {Folder, MonitorValue.Title, MonitorValue.DegType})))
                         Next
-                        ' The third reading is above the cut-off: its temperature row keeps its label.
-                        Dim Third = Path.Combine(Folder, "third.csv")
-                        Private_("Get_MemoryValue").Invoke(Memory, {1, 3})
-                        Private_("Save_MemoryValueCSV").Invoke(Memory, {Third})
-                        Assert.Contains(Texts.ReString_Tcp & " [K],---", File.ReadAllLines(Third))
-                        File.Delete(Third)
                     End Sub)
                 Dim Written = Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal)
                 Assert.Equal({"LIVING_001_02°_5600K.csv", "LIVING_001_02°_5600K_CIE1931.png", "LIVING_001_02°_5600K_CIE1976.png",

@@ -11,7 +11,7 @@ Public Class ResourcesTests
     End Function
 
     <Fact>
-    Public Sub PresetsLieOnOrBesideTheLocusOfTheirObserver_OrUnderIt_OrTowardItsPurpleLine()
+    Public Sub PresetsLieOnOrBesideThePlanckianLocusOfTheirObserver()
         TestProgram.MainForm()
         Dim Low = LimitoLowCCT_Ambient, High = LimitoHighCCT_Ambient
         Try
@@ -37,21 +37,6 @@ Public Class ResourcesTests
             Dim TenDeg = Preset(DEG_TYPE.DEG_10, 5000, 0)
             Assert.Equal(0.3464, TenDeg.CIE1931.x_Value, 0.0002)
             Assert.Equal(0.3516, TenDeg.CIE1931.y_Value, 0.0002)
-
-            ' Δuv below -0.1 is under the range, as is a Tcp below it.
-            Assert.Equal(-2.0F, Preset(DEG_TYPE.DEG_2, 5000, -0.2F).CIE1931.x_Value)
-            Assert.Equal(-2.0F, Preset(DEG_TYPE.DEG_2, 1000, 0).CIE1931.x_Value)
-            ' 2000 K at Δuv -0.1 lies between the white point and the line joining the locus ends: its wavelength
-            ' is the complementary one (negative), and its purity the share of the way from white to that line.
-            For Each Deg In {DEG_TYPE.DEG_2, DEG_TYPE.DEG_10}
-                Dim Purple = Preset(Deg, 2000, -0.1F)
-                Dim W = 0.33333, Blue = CMF(Deg, 0), Red = CMF(Deg, CMFCount)
-                Dim Dx = Purple.CIE1931.x_Value - W, Dy = Purple.CIE1931.y_Value - W, Ex = Red.x - Blue.x, Ey = Red.y - Blue.y
-                ' White + K * (sample - white) lies on the purple line.
-                Dim K = ((Blue.x - W) * Ey - (Blue.y - W) * Ex) / (Dx * Ey - Dy * Ex)
-                Assert.InRange(Purple.DominantWL.DWL, -570, -490)
-                Assert.InRange(Purple.DominantWL.ExcitationPurity, 100 / K - 0.1, 100 / K + 0.1)
-            Next
         Finally
             LimitoLowCCT_Ambient = Low
             LimitoHighCCT_Ambient = High

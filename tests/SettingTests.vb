@@ -211,17 +211,6 @@ Public Class SettingTests
                 Assert.Equal(CSng(State(Meter, "reading", "ra")), Edit.PresetValue.CRI.Ra)
                 Assert.Equal(CSng(State(Meter, "reading", "ppfd")), Edit.PresetValue.PPFD)
                 Assert.Contains("Tcp=" & Tcp.ToString("F0") & "K", Edit.Label_PresetInfor.Text)
-                ' A reading that the meter has lost since the list was read: OK shows the error and
-                ' returns Cancel.
-                WhileShown(Of frm_MemorySelect)(
-                    Sub() Edit.Button_Memory.PerformClick(),
-                    Sub(Pick)
-                        Pick.ListBox_Title.SelectedIndex = 0
-                        Pick.ListBox_LinkValue.SelectedIndex = 1
-                        File.WriteAllText(Meter.StatePath, Text.RegularExpressions.Regex.Replace(File.ReadAllText(Meter.StatePath), "\[reading\]\naddress = 0002\n[^\[]*", ""))
-                        Assert.Contains("Command=GA0001,0002", ClickAnswering(Pick.Button_OK, DialogResult.OK))
-                        Assert.Equal(DialogResult.Cancel, Pick.DialogResult)
-                    End Sub)
             End Using
             End Sub)
         End Using

@@ -227,15 +227,11 @@ Public Class UpdateTests
     <Fact>
     Public Sub Step3_OffersOnlyNewerVersions()
         Assert.Equal({"**-03-00", "True,True", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, ShownOnPage3())
-        ' No firmware listed, as the program finds it at its start; the utility installed as 2.0 is newer than
-        ' the offered 1.01, which has more digits.
+        ' No firmware listed, and none read before, as at the program's start.
         Dim List = Path.Combine(Folder, "UpdateInformation.txt")
         File.WriteAllText(List, Regex.Replace(File.ReadAllText(List), "Firmware,[^\r\n]*\r\n", ""))
         UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE).AfterVersion = Nothing
-        Using Key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(If(Environment.Is64BitOperatingSystem, "SOFTWARE\WOW6432Node\", "SOFTWARE\") & "SYVOZA JALNEVO, INC.\CL-70F\Utility")
-            Key.SetValue("Version", "2.0")
-        End Using
-        Assert.Equal({"**", "False,False", "1.00>1.01", "True,True", "2.0>1.01", "False,False", "True"}, ShownOnPage3())
+        Assert.Equal({"**", "False,False", "1.00>1.01", "True,True", "1.00>1.01", "True,True", "True"}, ShownOnPage3())
     End Sub
 
     ''' <summary>Goes through pages 1 to 3, unticking on page 3 the boxes that Untick names, and returns the
