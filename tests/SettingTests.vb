@@ -223,7 +223,7 @@ Public Class SettingTests
             Send("POw,3")
             InSetting(Sub(Dlg)
                 Assert.Equal(3, Dlg.Combo_AutoPowerOff_C7000.SelectedIndex)
-                ' Button_CustomDefault_Click after its Yes (frm_Setting.5.vb:191-196).
+                ' Button_CustomDefault_Click after its Yes (frm_Setting.HWSettingAndOK.vb:191-196).
                 Send("SR0", Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
                 Run(Dlg, "SettingInitilize2")
                 Assert.Equal(CInt(State(Meter, "meter", "power_off")), Dlg.Combo_AutoPowerOff_C7000.SelectedIndex)
@@ -244,7 +244,7 @@ Public Class SettingTests
             Send("AGw,1")
             InSetting(Sub(Dlg)
                 Assert.Equal("OLD", Dlg.TextBox_MemoryTitle_C7000.Text)
-                ' Button_AllDefault_Click after its two Yes answers (frm_Setting.5.vb:221-226).
+                ' Button_AllDefault_Click after its two Yes answers (frm_Setting.HWSettingAndOK.vb:221-226).
                 Send("SR1", Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
                 Run(Dlg, "SettingInitilize1")
                 Assert.NotEqual("OLD", Dlg.TextBox_MemoryTitle_C7000.Text)
