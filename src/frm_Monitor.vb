@@ -1,9 +1,4 @@
-Imports CL70F_Utility.Constants
-Imports CL70F_Utility.mod_file_Operation
-Imports CL70F_Utility.mod_MonitorData
-Imports CL70F_Utility.mod_Graph
 Imports System.Windows.Forms.DataVisualization.Charting
-Imports CL70F_Utility.ColourEngineeringConstants
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frm_Monitor
