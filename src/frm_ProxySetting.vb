@@ -9,11 +9,11 @@ Public Class frm_ProxySetting
     ''' </summary>
     Private Sub frm_ProxySetting_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Dim Enable As Boolean
-        If Me.Combo_ProxyType.SelectedIndex <> 2 Then
+        If Me.Combo_ProxyType.SelectedIndex <> PROXY_TYPE.PROXY_SETTING Then
             Enable = True
         Else
             ' Check_ProxyPort returns -1 for a port it rejects; both checks must pass.
-            Enable = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> -1
+            Enable = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> PROXY_PORT_ERR_CODE
         End If
 
         Me.Button_OK.Enabled = Enable
@@ -31,28 +31,28 @@ Public Class frm_ProxySetting
 
     Private Sub Combo_ProxyType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo_ProxyType.SelectedIndexChanged
 
-        Me.Label1.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Label2.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Label3.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Label4.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
+        Me.Label1.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Label2.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Label3.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Label4.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
 
-        Me.Text_Address.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
+        Me.Text_Address.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
         ' 255,255,192 matches the designer's edit color; disabled fields get the system Control
         ' color.
-        Me.Text_Address.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = 2, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
-        Me.Text_Port.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Text_Port.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = 2, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
+        Me.Text_Address.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
+        Me.Text_Port.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Text_Port.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
 
-        Me.Text_UserName.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Text_UserName.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = 2, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
-        Me.Text_Password.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = 2, True, False)
-        Me.Text_Password.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = 2, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
+        Me.Text_UserName.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Text_UserName.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
+        Me.Text_Password.Enabled = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, True, False)
+        Me.Text_Password.BackColor = IIf(Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING, Color.FromArgb(255, 255, 192), System.Drawing.SystemColors.Control)
 
 
-        If Me.Combo_ProxyType.SelectedIndex <> 2 Then
+        If Me.Combo_ProxyType.SelectedIndex <> PROXY_TYPE.PROXY_SETTING Then
             Me.Button_OK.Enabled = True
         Else
-            Me.Button_OK.Enabled = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> -1
+            Me.Button_OK.Enabled = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> PROXY_PORT_ERR_CODE
         End If
     End Sub
 
@@ -76,10 +76,10 @@ Public Class frm_ProxySetting
     End Sub
 
     Private Sub Text_Address_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_Address.TextChanged
-        If Me.Combo_ProxyType.SelectedIndex <> 2 Then
+        If Me.Combo_ProxyType.SelectedIndex <> PROXY_TYPE.PROXY_SETTING Then
             Me.Button_OK.Enabled = True
         Else
-            Me.Button_OK.Enabled = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> -1
+            Me.Button_OK.Enabled = Check_ProxyAddress(Me.Text_Address.Text) And Check_ProxyPort(Me.Text_Port.Text) <> PROXY_PORT_ERR_CODE
         End If
     End Sub
 
@@ -102,8 +102,8 @@ Public Class frm_ProxySetting
 
     Private Sub Text_Port_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_Port.TextChanged
         Dim Enable As Boolean = True
-        If Me.Combo_ProxyType.SelectedIndex = 2 Then
-            If Check_ProxyAddress(Me.Text_Address.Text) = False Or Check_ProxyPort(Me.Text_Port.Text) = -1 Then
+        If Me.Combo_ProxyType.SelectedIndex = PROXY_TYPE.PROXY_SETTING Then
+            If Check_ProxyAddress(Me.Text_Address.Text) = False Or Check_ProxyPort(Me.Text_Port.Text) = PROXY_PORT_ERR_CODE Then
                 Enable = False
             End If
         End If

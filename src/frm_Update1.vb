@@ -7,7 +7,7 @@ Public Class frm_Update1
         Dim CtrRow As Integer
 
         'Update_FW_Information
-        With UpdateInfor(0)
+        With UpdateInfor(UPDATE_ITEM.ITEM_FIRMWARE)
             ' BeforeVersion changes only when the command returns 0; otherwise it keeps its
             ' previous value.
             If USBCtr.CommandCtr_String( _
@@ -32,7 +32,7 @@ Public Class frm_Update1
         If ModelType <> MODEL_CODE.MODEL_C7000 Then
             ' Non-C7000 models use manual entry 2, and C7000 uses entry 3. An empty version greys
             ' out the row.
-            With UpdateInfor(2)
+            With UpdateInfor(UPDATE_ITEM.ITEM_C700MANUAL)
                 .Update = UPDATE_INF.UPDATE_FALSE
                 .UpdateReq = UPDATE_INF.UPDATE_FALSE
                 Label_ItemManual.Text = My.Resources.MyResources.ReString_C700Manual
@@ -43,7 +43,7 @@ Public Class frm_Update1
                 End If
             End With
         Else
-            With UpdateInfor(3)
+            With UpdateInfor(UPDATE_ITEM.ITEM_C7000MANUAL)
                 .Update = UPDATE_INF.UPDATE_FALSE
                 .UpdateReq = UPDATE_INF.UPDATE_FALSE
                 Label_ItemManual.Text = My.Resources.MyResources.ReString_CL70FManual
@@ -56,7 +56,7 @@ Public Class frm_Update1
         End If
 
         'Update_Utility_Information
-        With UpdateInfor(1)
+        With UpdateInfor(UPDATE_ITEM.ITEM_UTILITY)
             .Update = UPDATE_INF.UPDATE_FALSE
             .UpdateReq = UPDATE_INF.UPDATE_FALSE
             Label_ItemUtility.Text = My.Resources.MyResources.ReString_CL70FTitle
@@ -68,7 +68,7 @@ Public Class frm_Update1
         End With
 
         'Update_C7000Tool_Information
-        With UpdateInfor(4)
+        With UpdateInfor(UPDATE_ITEM.ITEM_C7000TOOL)
             .Update = UPDATE_INF.UPDATE_FALSE
             .UpdateReq = UPDATE_INF.UPDATE_FALSE
             Label_VerC7000Tool.Text = .BeforeVersion

@@ -57,7 +57,7 @@ Public Class frm_Update2
             ProxyPort = Check_ProxyPort(AppSettingInfor.ProxyCtr.Port)
 
             ''上記項目に問題が有ったら終了させる
-            If (ProxyCheckResult = False) Or (ProxyPort = -1) Then
+            If (ProxyCheckResult = False) Or (ProxyPort = PROXY_PORT_ERR_CODE) Then
                 ' An invalid proxy address, or a port result of -1, ends here before any request
                 ' and without the 5-second wait. Only Back is enabled.
                 Me.Label1.Text = My.Resources.MyResources.ReString_UpdateMsg13

@@ -500,10 +500,10 @@ SkipEnd:
     Private Function Download_Start() As Boolean
         Dim bRet As Boolean = False
         Dim USBCon As frm_Main.USBCONNECT_TYPE
-        Dim ddd As Long
+        Dim CommRc As Long
 
-        ddd = USBCtr.CommandCtr_String("DV", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-        If ddd = 0 Then
+        CommRc = USBCtr.CommandCtr_String("DV", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+        If CommRc = 0 Then
             Thread.Sleep(3000)
 
             Do
@@ -521,27 +521,26 @@ SkipEnd:
     End Function
 
     Private Function Req_AreaErace() As Boolean
-        Dim ddd As Long
-        Dim ddd2 As Int32 = 0
+        Dim CommRc As Long
         Dim DLSTAT As DLPRO_STATUS = DLPRO_STATUS.DLSTA_IDLE
         Dim bRet As Boolean
         With USBCtr
-            ddd = .CommandCtr_String("DEN", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-            If ddd = 0 Then
+            CommRc = .CommandCtr_String("DEN", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+            If CommRc = 0 Then
                 DLSTAT = DLStatusChk()
                 While (DLSTAT = DLPRO_STATUS.DLSTA_BUSY)
                     System.Threading.Thread.Sleep(WAIT_TIME)
                     System.Windows.Forms.Application.DoEvents()
 
-                    ddd = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-                    If ddd <> 0 Then Exit While
+                    CommRc = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+                    If CommRc <> 0 Then Exit While
 
                     DLSTAT = DLStatusChk()
                 End While
             End If
 
             '**正常にダウンロードされ、エリアエラーも発生していないか？
-            bRet = IIf(ddd = 0 And DLSTAT = DLPRO_STATUS.DLSTA_IDLE, True, False)
+            bRet = IIf(CommRc = 0 And DLSTAT = DLPRO_STATUS.DLSTA_IDLE, True, False)
 
         End With
 
@@ -550,7 +549,6 @@ SkipEnd:
 
     Private Function Read_DownloadFile(ByVal DownloadFIle As String) As Boolean
         Dim bRet As Boolean
-        Dim ddd As Long
         Dim lp As Integer
 
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(DownloadFIle, System.Text.Encoding.GetEncoding("Shift_JIS"))
@@ -600,39 +598,38 @@ SkipEnd:
 
     Private Function End_Download() As Boolean
         Dim bRet As Boolean
-        Dim ddd As Long
-        Dim CtrMode As DLPRO_STATUS = DLPRO_STATUS.DLSTA_IDLE
-        CtrMode = DLPRO_STATUS.DLSTA_IDLE
+        Dim CommRc As Long
+        Dim DLSTAT As DLPRO_STATUS = DLPRO_STATUS.DLSTA_IDLE
 
 
         With USBCtr
-            ddd = .CommandCtr_String("DD", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-            If ddd = 0 Then
-                CtrMode = DLStatusChk()
-                While CtrMode = DLPRO_STATUS.DLSTA_BUSY
+            CommRc = .CommandCtr_String("DD", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+            If CommRc = 0 Then
+                DLSTAT = DLStatusChk()
+                While DLSTAT = DLPRO_STATUS.DLSTA_BUSY
                     Thread.Sleep(WAIT_TIME)
-                    ddd = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-                    If ddd <> 0 Then
+                    CommRc = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+                    If CommRc <> 0 Then
                         Exit While
                     End If
 
-                    CtrMode = DLStatusChk()
+                    DLSTAT = DLStatusChk()
                 End While
             End If
 
-            bRet = IIf(ddd = 0 And CtrMode = DLPRO_STATUS.DLSTA_IDLE, True, False)
+            bRet = IIf(CommRc = 0 And DLSTAT = DLPRO_STATUS.DLSTA_IDLE, True, False)
         End With
         Return bRet
     End Function
 
     Private Function Shutdown_System() As Boolean
         Dim bRet As Boolean
-        Dim ddd As Long
+        Dim CommRc As Long
 
         Thread.Sleep(WAIT_TIME)
 
-        ddd = USBCtr.CommandCtr_String("DN", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
-        bRet = IIf(ddd = 0, True, False)
+        CommRc = USBCtr.CommandCtr_String("DN", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
+        bRet = IIf(CommRc = 0, True, False)
 
         Shutdown_System = bRet
     End Function
@@ -653,9 +650,9 @@ SkipEnd:
 
 
     Private Function Set_DownloadData(ByVal DLData As String) As Boolean
-        Dim ddd As Long = 0
+        Dim CommRc As Long = 0
         Dim bRet As Boolean
-        Dim CtrMode As DLPRO_STATUS
+        Dim DLSTAT As DLPRO_STATUS
         Dim i As Integer
 
         Command.Length = 0
@@ -677,38 +674,38 @@ SkipEnd:
 
         If Command.Length <> 0 Then
             With USBCtr
-                ddd = .CommandCtr_Binary(Command, Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-                If ddd = 0 Then
-                    CtrMode = DLStatusChk()
-                    While CtrMode = DLPRO_STATUS.DLSTA_BUSY
+                CommRc = .CommandCtr_Binary(Command, Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+                If CommRc = 0 Then
+                    DLSTAT = DLStatusChk()
+                    While DLSTAT = DLPRO_STATUS.DLSTA_BUSY
                         Thread.Sleep(WAIT_TIME)
-                        ddd = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
-                        If ddd <> 0 Then
+                        CommRc = .CommandCtr_String("DR", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_DOWNLOAD)
+                        If CommRc <> 0 Then
                             Exit While
                         End If
-                        CtrMode = DLStatusChk()
+                        DLSTAT = DLStatusChk()
                     End While
                 End If
             End With
         End If
 
-        bRet = IIf(ddd = 0 And CtrMode = DLPRO_STATUS.DLSTA_IDLE, True, False)
+        bRet = IIf(CommRc = 0 And DLSTAT = DLPRO_STATUS.DLSTA_IDLE, True, False)
         Return bRet
     End Function
 
     Private Function DLStatusChk() As DLPRO_STATUS
-        Dim ddd As DLPRO_STATUS
+        Dim Status As DLPRO_STATUS
         Select Case Response.Data(5)
-            Case Convert.ToByte(&H40)
-                ddd = DLPRO_STATUS.DLSTA_IDLE
-            Case Convert.ToByte(&H41)
-                ddd = DLPRO_STATUS.DLSTA_BUSY
-            Case Convert.ToByte(&H42)
-                ddd = DLPRO_STATUS.DLSTA_FAILURE
+            Case DLPRO_STATUS.DLSTA_IDLE
+                Status = DLPRO_STATUS.DLSTA_IDLE
+            Case DLPRO_STATUS.DLSTA_BUSY
+                Status = DLPRO_STATUS.DLSTA_BUSY
+            Case DLPRO_STATUS.DLSTA_FAILURE
+                Status = DLPRO_STATUS.DLSTA_FAILURE
             Case Else
-                ddd = DLPRO_STATUS.DLSTA_FAILURE
+                Status = DLPRO_STATUS.DLSTA_FAILURE
         End Select
-        Return ddd
+        Return Status
     End Function
 
 End Class
