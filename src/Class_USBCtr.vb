@@ -281,7 +281,7 @@ RECEIVECLEAR_AFT:
     Private Sub ErrorMessage(ByVal ErrCode As Long)
         Dim ErrMessage As String
 
-        If ErrCode <> 0 Then
+        If ErrCode <> SKIO_STS_SUCCESS Then
             Select Case ErrCode
                 ' An execute error is shown with the same text as a missing device.
                 Case SKIO_STS_EXECUTE_ERR

@@ -64,7 +64,6 @@ Public Class frm_Main
 
     Private Sub frm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MyAppInfor As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
-        Dim wBmp As Bitmap
         Dim Param() As String
         Dim Index As Integer
 
@@ -74,8 +73,7 @@ Public Class frm_Main
         UpdateSaver = "http://www.update-server.example"
         UpdateFolder = "SoftwareUpdate/CL-70F"
         AppTitle = My.Resources.MyResources.ReString_CL70FTitle
-        wBmp = My.Resources.CL70F_CommOff
-        PictureImage.Image = wBmp
+        PictureImage.Image = My.Resources.CL70F_CommOff
         Me.Text = AppTitle
         AppVersion = MyAppInfor.ProductMajorPart & "." & MyAppInfor.ProductMinorPart.ToString("D2") & "." & MyAppInfor.ProductBuildPart.ToString("D2")
         AppPath = System.Windows.Forms.Application.StartupPath
@@ -112,8 +110,8 @@ Public Class frm_Main
 
         Get_CMFValue()
         Get_BlackBodyRadiationValue()
-        ReDim Command.Data(64)
-        ReDim Response.Data(4160)
+        ReDim Command.Data(Class_USBCtr.MAX_CMDBUF_SIZE)
+        ReDim Response.Data(Class_USBCtr.MAX_RESBUF_SIZE)
 
         IntervalTimer_Tick(Nothing, Nothing)
         ModelList.Visible = False
@@ -186,15 +184,15 @@ Public Class frm_Main
                                 ModelType = MODEL_CODE.MODEL_C7000
                             End If
                             If (ModelType = MODEL_CODE.MODEL_C700) Or (ModelType = MODEL_CODE.MODEL_C700R) Then
-                                LimitoLowCCT_Ambient = 1600
-                                LimitoHighCCT_Ambient = 40000
-                                LimitoLowCCT_Flash = 2500
-                                LimitoHighCCT_Flash = 40000
+                                LimitoLowCCT_Ambient = LIMITO_LOW_CCT_AMBIENT_C700
+                                LimitoHighCCT_Ambient = LIMITO_HIGH_CCT_AMBIENT_C700
+                                LimitoLowCCT_Flash = LIMITO_LOW_CCT_FLASH_C700
+                                LimitoHighCCT_Flash = LIMITO_HIGH_CCT_FLASH_C700
                             Else
-                                LimitoLowCCT_Ambient = 1563
-                                LimitoHighCCT_Ambient = 100000
-                                LimitoLowCCT_Flash = 2500
-                                LimitoHighCCT_Flash = 100000
+                                LimitoLowCCT_Ambient = LIMITO_LOW_CCT_AMBIENT_C7000
+                                LimitoHighCCT_Ambient = LIMITO_HIGH_CCT_AMBIENT_C7000
+                                LimitoLowCCT_Flash = LIMITO_LOW_CCT_FLASH_C7000
+                                LimitoHighCCT_Flash = LIMITO_HIGH_CCT_FLASH_C7000
                             End If
                         Case 3
                             If ButtonType <> BUTTON_TYPE.BUTTON_UPDATE Then
@@ -203,12 +201,12 @@ Public Class frm_Main
                                 WorkStep += 3
                             End If
                         Case 4
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             DestinationCountry = CType(ResString, DESTINATION_COUNTRY)
                         Case 5
                             Status = .CommandCtr_String("FTr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 6
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             ftcdMonitor = CType(ResString, FT_CD_CTR)
                     End Select
 
@@ -249,11 +247,6 @@ Public Class frm_Main
 
     Private Sub IntervalTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IntervalTimer.Tick
         Dim wNewConnect As USBCONNECT_TYPE
-        Dim wIdleBmp As Bitmap
-        Dim wBusyBmp As Bitmap
-        Dim wErrorBmp As Bitmap
-        Dim wWarningBmp As Bitmap
-        Dim wOffBmp As Bitmap
 
         If Status_Time.Text <> Date.Now.ToString("t") Then
             Status_Date.Text = Date.Now.ToString("d")
@@ -272,40 +265,35 @@ Public Class frm_Main
                         Button_Memory.Enabled = False
                         Button_Update.Enabled = False
                         Status_USB.Text = My.Resources.MyResources.ReString_NoneConnect
-                        wOffBmp = My.Resources.CL70F_CommOff
-                        PictureImage.Image = wOffBmp
+                        PictureImage.Image = My.Resources.CL70F_CommOff
                     Case USBCONNECT_TYPE.USB_CONNECT_IDLE
                         Button_Infor.Enabled = True
                         Button_Setting.Enabled = True
                         Button_Memory.Enabled = True
                         Button_Update.Enabled = True
                         Status_USB.Text = My.Resources.MyResources.ReString_ConnectIdle
-                        wIdleBmp = My.Resources.CL70F_CommOn
-                        PictureImage.Image = wIdleBmp
+                        PictureImage.Image = My.Resources.CL70F_CommOn
                     Case USBCONNECT_TYPE.USB_CONNECT_BUSY
                         Button_Infor.Enabled = False
                         Button_Setting.Enabled = False
                         Button_Memory.Enabled = False
                         Button_Update.Enabled = False
                         Status_USB.Text = My.Resources.MyResources.ReString_ConnectBusy
-                        wBusyBmp = My.Resources.CL70F_CommOn
-                        PictureImage.Image = wBusyBmp
+                        PictureImage.Image = My.Resources.CL70F_CommOn
                     Case USBCONNECT_TYPE.USB_CONNECT_ERROR
                         Button_Infor.Enabled = False
                         Button_Setting.Enabled = False
                         Button_Memory.Enabled = False
                         Button_Update.Enabled = False
                         Status_USB.Text = My.Resources.MyResources.ReString_ConnectError
-                        wErrorBmp = My.Resources.CL70F_Error
-                        PictureImage.Image = wErrorBmp
+                        PictureImage.Image = My.Resources.CL70F_Error
                     Case USBCONNECT_TYPE.USB_CONNECT_WARNING
                         Button_Infor.Enabled = True
                         Button_Setting.Enabled = True
                         Button_Memory.Enabled = True
                         Button_Update.Enabled = True
                         Status_USB.Text = My.Resources.MyResources.ReString_ConnectWarning
-                        wWarningBmp = My.Resources.CL70F_Warning
-                        PictureImage.Image = wWarningBmp
+                        PictureImage.Image = My.Resources.CL70F_Warning
                 End Select
             End If
         End If
@@ -315,40 +303,36 @@ Public Class frm_Main
     Public Function USB_ConnectCheck(ModelCheck As Boolean) As USBCONNECT_TYPE
         Dim wStatus As Long
         Dim wNewConnectStatus As USBCONNECT_TYPE
-        Dim wResString As String
-        Dim wUsbCtr As Class_USBCtr
 
-        wUsbCtr = USBCtr
         wNewConnectStatus = USBCONNECT_TYPE.USB_NONE_CONNECT
-        wStatus = wUsbCtr.USB_ConnectControl(Class_USBCtr.DEVICECTR_TYPE.DEVICE_OPEN)
+        wStatus = USBCtr.USB_ConnectControl(Class_USBCtr.DEVICECTR_TYPE.DEVICE_OPEN)
         If wStatus = 0 Then
-            wStatus = wUsbCtr.CommandCtr_String("ST", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
+            wStatus = USBCtr.CommandCtr_String("ST", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
             If wStatus = 0 Then
-                If (Response.Data(2) And &H1) = &H1 Then
+                If (Response.Data(2) And STATUS_1.STA1_BUSY) = STATUS_1.STA1_BUSY Then
                     wNewConnectStatus = USBCONNECT_TYPE.USB_CONNECT_BUSY
-                ElseIf (Response.Data(2) And &H2) = &H2 Then
-                    wUsbCtr.CommandCtr_String("RT0", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
+                ElseIf (Response.Data(2) And STATUS_1.STA1_REMODE) = STATUS_1.STA1_REMODE Then
+                    USBCtr.CommandCtr_String("RT0", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                     wNewConnectStatus = USBCONNECT_TYPE.USB_CONNECT_BUSY
-                ElseIf (Response.Data(2) And &H10) = &H10 Then
+                ElseIf (Response.Data(2) And STATUS_1.STA1_ERROR) = STATUS_1.STA1_ERROR Then
                     wNewConnectStatus = USBCONNECT_TYPE.USB_CONNECT_ERROR
-                ElseIf (Response.Data(2) And &H8) = &H8 Then
+                ElseIf (Response.Data(2) And STATUS_1.STA1_WARNING) = STATUS_1.STA1_WARNING Then
                     wNewConnectStatus = USBCONNECT_TYPE.USB_CONNECT_WARNING
                 Else
                     wNewConnectStatus = USBCONNECT_TYPE.USB_CONNECT_IDLE
                 End If
                 If ModelCheck Then
                     If (USBCONNECT_TYPE.USB_CONNECT_IDLE = wNewConnectStatus) Or (USBCONNECT_TYPE.USB_CONNECT_WARNING = wNewConnectStatus) Then
-                        wStatus = wUsbCtr.CommandCtr_String("RT0", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
+                        wStatus = USBCtr.CommandCtr_String("RT0", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         If (wStatus = 0) AndAlso (Response.Length <> 6) Then
                             wNewConnectStatus = USBCONNECT_TYPE.USB_NONE_CONNECT
                         End If
                     End If
 
-                    wStatus = wUsbCtr.CommandCtr_String("MN", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
+                    wStatus = USBCtr.CommandCtr_String("MN", Response, Class_USBCtr.ERROR_TYPE.ERR_NONE_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                     If wStatus = 0 Then
-                        wResString = USBCtr.Binary2String(Response)
-                        If wResString.Replace(Chr(0), "") <> "CL-70F" Then
+                        If USBCtr.Binary2String(Response).Replace(Chr(0), "") <> "CL-70F" Then
                             wNewConnectStatus = USBCONNECT_TYPE.USB_NONE_CONNECT
                         End If
                     End If
@@ -357,7 +341,6 @@ Public Class frm_Main
             End If
         End If
         USB_ConnectCheck = wNewConnectStatus
-        wUsbCtr = Nothing
     End Function
 
     Private Sub Get_CMFValue()
@@ -383,7 +366,6 @@ Public Class frm_Main
 
         wStringList = My.Resources.ColorMatchingFunction_10deg
         strCollect = Split(wStringList, vbCrLf)
-        CMFCount = CMFCount
         For ValueCount = 0 To CMFCount
             codeCollect = strCollect(ValueCount).Split(",")
             CMF(1, ValueCount).WaveLength = CInt(codeCollect(0))

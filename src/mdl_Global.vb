@@ -663,17 +663,17 @@ Public Module mdl_Global
     ''' <param name="Start">Buffer Start Position</param>
     Public Function Change_Binary2Double(ByVal Start As Integer) As Double
         Dim TempBuffer(8) As Byte
-        Dim TempSingle As Double
+        Dim TempDouble As Double
         Dim i As Integer
 
         For i = 7 To 0 Step -1
             TempBuffer(i) = Response.Data(Start)
             Start = Start + 1
         Next
-        TempSingle = 0
-        Byte2Double(TempSingle, TempBuffer(0), 8)
+        TempDouble = 0
+        Byte2Double(TempDouble, TempBuffer(0), 8)
 
-        Return TempSingle
+        Return TempDouble
     End Function
 
     ''' <summary>
@@ -723,10 +723,10 @@ Public Module mdl_Global
     Public Sub CommSet_Double2Binary(ByVal CommValue As Double)
         Dim TempBuffer(8) As Byte
         Dim i As Integer
-        Dim TempSingle As Double
+        Dim TempDouble As Double
 
-        TempSingle = CommValue
-        Double2Byte(TempBuffer(0), TempSingle, 8)
+        TempDouble = CommValue
+        Double2Byte(TempBuffer(0), TempDouble, 8)
         For i = 7 To 0 Step -1
             Command.Data(Command.Length) = TempBuffer(i)
             Command.Length = Command.Length + 1
