@@ -23,31 +23,31 @@ Public Class frm_Memory
         Me.Text = My.Resources.MyResources.ReString_MemManag
 
         '1nm Step Spectrum Items
-        MonitorValue.Spectrum_1nmStep.MinWavelength = 380
-        MonitorValue.Spectrum_1nmStep.MaxWavelength = 780
-        MonitorValue.Spectrum_1nmStep.WaveLengthStep = 1
+        MonitorValue.Spectrum_1nmStep.MinWavelength = WAVELENGTH_MIN
+        MonitorValue.Spectrum_1nmStep.MaxWavelength = WAVELENGTH_MAX
+        MonitorValue.Spectrum_1nmStep.WaveLengthStep = WAVELENGTH_1NM_STEP
         ' (780 - 380) / 1 + 1 = 401 points. The array bound is ValueCount - 1 = 400, matching the
         ' 0 To 400 loops in Get_MemoryValue and the CSV export.
         MonitorValue.Spectrum_1nmStep.ValueCount = CInt((MonitorValue.Spectrum_1nmStep.MaxWavelength - MonitorValue.Spectrum_1nmStep.MinWavelength) / MonitorValue.Spectrum_1nmStep.WaveLengthStep + 1)
         ReDim MonitorValue.Spectrum_1nmStep.Value(MonitorValue.Spectrum_1nmStep.ValueCount - 1)
 
         '5nm Step Spectrum Items
-        MonitorValue.Spectrum_5nmStep.MinWavelength = 380
-        MonitorValue.Spectrum_5nmStep.MaxWavelength = 780
-        MonitorValue.Spectrum_5nmStep.WaveLengthStep = 5
+        MonitorValue.Spectrum_5nmStep.MinWavelength = WAVELENGTH_MIN
+        MonitorValue.Spectrum_5nmStep.MaxWavelength = WAVELENGTH_MAX
+        MonitorValue.Spectrum_5nmStep.WaveLengthStep = WAVELENGTH_5NM_STEP
         ' (780 - 380) / 5 + 1 = 81 points, indices 0 to 80.
         MonitorValue.Spectrum_5nmStep.ValueCount = CInt((MonitorValue.Spectrum_5nmStep.MaxWavelength - MonitorValue.Spectrum_5nmStep.MinWavelength) / MonitorValue.Spectrum_5nmStep.WaveLengthStep + 1)
         ReDim MonitorValue.Spectrum_5nmStep.Value(MonitorValue.Spectrum_5nmStep.ValueCount - 1)
 
         'Relative Relative Intensity
-        MonitorValue.RelativeIntensity.MinWavelength = 380
-        MonitorValue.RelativeIntensity.MaxWavelength = 780
-        MonitorValue.RelativeIntensity.WaveLengthStep = 1
+        MonitorValue.RelativeIntensity.MinWavelength = WAVELENGTH_MIN
+        MonitorValue.RelativeIntensity.MaxWavelength = WAVELENGTH_MAX
+        MonitorValue.RelativeIntensity.WaveLengthStep = WAVELENGTH_1NM_STEP
         MonitorValue.RelativeIntensity.ValueCount = CInt((MonitorValue.RelativeIntensity.MaxWavelength - MonitorValue.RelativeIntensity.MinWavelength) / MonitorValue.RelativeIntensity.WaveLengthStep + 1)
         ReDim MonitorValue.RelativeIntensity.Value(MonitorValue.RelativeIntensity.ValueCount - 1)
 
         ' Bound 14 gives 15 slots, R1 to R15, read at record offsets 353 to 423.
-        ReDim MonitorValue.ColorRenditionIndexes.Ri(14)
+        ReDim MonitorValue.ColorRenditionIndexes.Ri(CRI_COUNT - 1)
 
         ' This default holds on any path that never reaches the unit query, including Japan and a
         ' failed command.
@@ -68,7 +68,7 @@ Public Class frm_Memory
                         CommRc = .CommandCtr_String("IUr", Response, ERROR_TYPE.ERR_CHECK, CMD_TYPE.CMD_NORMAL)
                     Case 2
                         '照度単位データ受信
-                        ResString = .Binary2String(Response).ToString
+                        ResString = .Binary2String(Response)
                         ' The reply text is converted to the enum as a number, so it must hold the
                         ' numeric value of a member.
                         IllumiUnit = CType(ResString, ILLUMI_UNIT_TYPE)
@@ -77,7 +77,7 @@ Public Class frm_Memory
                         CommRc = .CommandCtr_String("FTr", Response, ERROR_TYPE.ERR_CHECK, CMD_TYPE.CMD_NORMAL)
                     Case 4
                         '光源の種別
-                        ResString = .Binary2String(Response).ToString
+                        ResString = .Binary2String(Response)
                         ftcdMonitor = CType(ResString, FT_CD_CTR)
                 End Select
                 ' A non-zero return code jumps past the last step, and any value not yet read
@@ -374,7 +374,7 @@ Public Class frm_Memory
     ''' </summary>
     Private Sub Get_MemoryTitle()
         Dim Sequence As Integer = 0             '制御順序番号
-        Dim MemTitleID As Integer = 0           'タイトル件数
+        Dim MemTitleCount As Integer = 0        'タイトル件数
         Dim CommRc As Long = 0&                 '復帰信号
 
         Dim OneHit As Integer
@@ -401,13 +401,13 @@ Public Class frm_Memory
                         ' After null characters are removed, characters 10 to 13 of the MI reply
                         ' hold the title count, e.g. "0007" gives 7. Anything not numeric makes
                         ' Integer.Parse throw.
-                        MemTitleID = Integer.Parse(ResString.Substring(10, 4))
-                        GroupBox_Title.Text = My.Resources.MyResources.ReString_MemoryTitle & " [ " & MemTitleID.ToString & " ]"
+                        MemTitleCount = Integer.Parse(ResString.Substring(10, 4))
+                        GroupBox_Title.Text = My.Resources.MyResources.ReString_MemoryTitle & " [ " & MemTitleCount.ToString & " ]"
                         '-------------------------------
                         ' タイトル取得処理
                         '-------------------------------
-                        If (MemTitleID > 0) Then
-                            For OneHit = 1 To MemTitleID
+                        If (MemTitleCount > 0) Then
+                            For OneHit = 1 To MemTitleCount
                                 CommRc = .CommandCtr_String("GT" & OneHit.ToString("D4"), Response, ERROR_TYPE.ERR_CHECK, CMD_TYPE.CMD_NORMAL)
                                 ' Stops at the first failing title, so the list always holds
                                 ' titles 1 to k with no gap and the index mapping still holds.
@@ -492,7 +492,7 @@ Public Class frm_Memory
                                     OneColor = LinkTitle & "_" & OneHit.ToString("D3") & "_" & IIf(TcpValue.Angle = DEG_TYPE.DEG_2, "02", "10") & My.Resources.MyResources.ReString_ViewAngle_Unit
                                     ' Above 2300000 K no temperature is printed, and the CSV
                                     ' export uses the same cut-off.
-                                    If (TcpValue.Tcp > 2300000.0F) Then
+                                    If (TcpValue.Tcp > CALCUL_NG_CHK_VALUE) Then
                                         OneColor &= "_---K"
                                     Else
                                         If (TcpValue.MeasMode = MEAS_MODE.MODE_AMBIENT) Then
@@ -596,13 +596,13 @@ Public Class frm_Memory
                     MonitorValue.DominantWaveLength.ExcitationPurity = Change_Binary2Single(343)
 
                     MonitorValue.ColorRenditionIndexes.Ra = Change_Binary2Single(348)
-                    For DataCount = 0 To 14
+                    For DataCount = 0 To CRI_COUNT - 1
                         MonitorValue.ColorRenditionIndexes.Ri(DataCount) = Change_Binary2Single(353 + DataCount * 5)
                     Next DataCount
 
                     ' 81 values from 380 to 780 nm at offsets 428 to 748.
-                    For DataCount = 0 To 80
-                        MonitorValue.Spectrum_5nmStep.Value(DataCount).Wavelength = 380 + 5 * DataCount
+                    For DataCount = 0 To WAVELENGTH_5NM_COUNT - 1
+                        MonitorValue.Spectrum_5nmStep.Value(DataCount).Wavelength = WAVELENGTH_MIN + WAVELENGTH_5NM_STEP * DataCount
                         MonitorValue.Spectrum_5nmStep.Value(DataCount).Intensity = Change_Binary2Single(428 + DataCount * 4)
                     Next DataCount
 
@@ -610,8 +610,8 @@ Public Class frm_Memory
                     MonitorValue.PeakWaveLength.Wavelength = 0
                     ' 401 values from 380 to 780 nm at offsets 753 to 2353, directly after the 5
                     ' nm block.
-                    For DataCount = 0 To 400
-                        MonitorValue.Spectrum_1nmStep.Value(DataCount).Wavelength = 380 + 1 * DataCount
+                    For DataCount = 0 To WAVELENGTH_1NM_COUNT - 1
+                        MonitorValue.Spectrum_1nmStep.Value(DataCount).Wavelength = WAVELENGTH_MIN + WAVELENGTH_1NM_STEP * DataCount
                         MonitorValue.Spectrum_1nmStep.Value(DataCount).Intensity = Change_Binary2Single(753 + DataCount * 4)
                         ' Strict comparison keeps the first wavelength when two points share the
                         ' peak. Starting from 0 means a spectrum with no positive value leaves the
@@ -621,7 +621,7 @@ Public Class frm_Memory
                             MonitorValue.PeakWaveLength.Wavelength = MonitorValue.Spectrum_1nmStep.Value(DataCount).Wavelength
                         End If
                     Next DataCount
-                    For DataCount = 0 To 400
+                    For DataCount = 0 To WAVELENGTH_1NM_COUNT - 1
                         MonitorValue.RelativeIntensity.Value(DataCount).Wavelength = MonitorValue.Spectrum_1nmStep.Value(DataCount).Wavelength
                         ' Each point is divided by the peak, so the peak point becomes 1, e.g. 0.4
                         ' against a peak of 0.8 gives 0.5.
@@ -777,15 +777,15 @@ Public Class frm_Memory
                 Else
                     TextAll &= " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0) & vbCrLf
                 End If
-                TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4) & vbCrLf
                 ' With the light source setting disabled, only lux is written whatever IllumiUnit
                 ' says.
                 If (ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE) Then
                     If (ExposureCtr = True) Then
                         ' Ambient limits are 1 to 200000, and the other modes use 20 to 20480.
-                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                     Else
-                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                     End If
                     ' Every illuminance branch writes two lines, either two values or one value
                     ' and a blank, so the rows after it keep the same position.
@@ -794,28 +794,28 @@ Public Class frm_Memory
                     Select Case IllumiUnit
                         Case ILLUMI_UNIT_TYPE.LX_FC
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                                 ' Foot-candle limits are the lux limits divided by 10.764, e.g.
                                 ' 200000 / 10.764 ≈ 18580.6 and 20480 / 10.764 ≈ 1902.65.
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                             End If
                         Case ILLUMI_UNIT_TYPE.LX_ONLY
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             End If
                         Case ILLUMI_UNIT_TYPE.FT_ONLY
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             End If
                     End Select
@@ -831,7 +831,7 @@ Public Class frm_Memory
                 Select Case MonitorValue.LBStep
                     Case WBAxis_LimitStep.LIMIT_5mK
                         ' Raw value with limits ±500.
-                        TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value, -500, 500, 0) & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value, LIMITO_LOW_LB, LIMITO_HIGH_LB, 0) & vbCrLf
                     Case WBAxis_LimitStep.LIMIT_25mK
                         ' Divided by 10 with limits ±50, e.g. 120 becomes 12.
                         TextAll &= My.Resources.MyResources.ReString_LBIndex & " [" & My.Resources.MyResources.ReString_UnitdaMK & "]" & Separator & StringConvert_forCSV(MonitorValue.LB.Value / 10, -50, 50, 0) & vbCrLf
@@ -849,16 +849,16 @@ Public Class frm_Memory
                 ' The sign of CC becomes a suffix on the absolute value: negative gets "G",
                 ' positive "M" and zero none. Below -100 the text "Under" is written.
                 If (0 = MonitorValue.CC.Value) Then
-                    TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1) & vbCrLf
                 Else
                     If (0 > MonitorValue.CC.Value) Then
-                        If (MonitorValue.CC.Value >= -100) Then
-                            TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G") & vbCrLf
+                        If (MonitorValue.CC.Value >= LIMITO_LOW_CC) Then
+                            TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "G") & vbCrLf
                         Else
                             TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & "Under" & vbCrLf
                         End If
                     Else
-                        TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M") & vbCrLf
+                        TextAll &= My.Resources.MyResources.ReString_CCIndex & Separator & StringConvert_forCSV(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "M") & vbCrLf
                     End If
                 End If
 
@@ -873,7 +873,7 @@ Public Class frm_Memory
             Else
                 TextAll &= My.Resources.MyResources.ReString_ViewAngle & " [" & My.Resources.MyResources.ReString_ViewAngle_Unit & "]" & Separator & IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10") & vbCrLf
                 ' Above 2300000 K the temperature, Δuv and all CRI rows are written as "---".
-                If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
+                If (MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE) Then
                     TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & "---" & vbCrLf
                 Else
                     If (IsAmbient_MonitorValue() = True) Then
@@ -882,81 +882,81 @@ Public Class frm_Memory
                         TextAll &= My.Resources.MyResources.ReString_Tcp & " [K]" & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0) & vbCrLf
                     End If
                 End If
-                If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
+                If (MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE) Then
                     TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & "---" & vbCrLf
                 Else
-                    TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Deltauv & Separator & StringConvert_forCSV(MonitorValue.ColorTemperature.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4) & vbCrLf
                 End If
                 If (ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE) Then
                     If (ExposureCtr = True) Then
-                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                     Else
-                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                        TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                     End If
                     TextAll &= vbCrLf
                 Else
                     Select Case IllumiUnit
                         Case ILLUMI_UNIT_TYPE.LX_FC
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                             End If
                         Case ILLUMI_UNIT_TYPE.LX_ONLY
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasLxs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             End If
                         Case ILLUMI_UNIT_TYPE.FT_ONLY
                             If (ExposureCtr = True) Then
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             Else
-                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
+                                TextAll &= MeasureType & " [" & MeasFCs & "]" & Separator & StringConvert_forCSV_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY) & vbCrLf
                                 TextAll &= vbCrLf
                             End If
                     End Select
                 End If
 
                 '測定波長追加
-                TextAll &= My.Resources.MyResources.ReString_PeakWaveLength & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_PeakWaveLength & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.PeakWaveLength.Wavelength, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0) & vbCrLf
                 '各種色度値追加
                 If (MonitorValue.DegType = DEG_TYPE.DEG_2) Then
                     ' 2° readings use CIE1931 labels, while 10° readings write the same fields
                     ' under CIE1964 and 10° labels.
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " X" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Y" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Z" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1931x & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1931y & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1931z & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1976u & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1976v & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " X" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Y" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " Z" & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931x & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931y & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1931z & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976u & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976v & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
                 Else
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusX10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusY10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusZ10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, 0, 1000000, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1964x10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1964y10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1964z10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1976u10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, 0, 1, 4) & vbCrLf
-                    TextAll &= My.Resources.MyResources.ReString_CIE1976v10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, 0, 1, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusX10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusY10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_Tristimulus_Value & " " & My.Resources.MyResources.ReString_TristimulusZ10deg & Separator & StringConvert_forCSV(MonitorValue.Tristimulus.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964x10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964y10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1964z10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1931Axis.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976u10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_CIE1976v10deg & Separator & StringConvert_forCSV(MonitorValue.CIE1976Axis.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4) & vbCrLf
                 End If
 
                 ' The range allows negative dominant wavelength values.
-                TextAll &= My.Resources.MyResources.ReString_DWL & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.DWL, -780, 780, 0) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_pe & " [%]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.ExcitationPurity, 0, 100, 2) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_DWL & " [nm]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.DWL, LIMITO_LOW_DWL, LIMITO_HIGH_DWL, 0) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_pe & " [%]" & Separator & StringConvert_forCSV(MonitorValue.DominantWaveLength.ExcitationPurity, LIMITO_LOW_PE, LIMITO_HIGH_PE, 2) & vbCrLf
                 If (PPFD_Enable = True) Then
-                    TextAll &= My.Resources.MyResources.ReString_PPFD & " [" & My.Resources.MyResources.ReString_PPFD_Unit & "]" & Separator & StringConvert_forCSV(MonitorValue.PPFD, 0, 9999.9F, 1) & vbCrLf
+                    TextAll &= My.Resources.MyResources.ReString_PPFD & " [" & My.Resources.MyResources.ReString_PPFD_Unit & "]" & Separator & StringConvert_forCSV(MonitorValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1) & vbCrLf
                 End If
             End If
 
-            If (MonitorValue.ColorTemperature.Tcp > 2300000.0F) Then
+            If (MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE) Then
                 TextAll &= My.Resources.MyResources.ReString_CRI & " Ra" & Separator & "---" & vbCrLf
                 TextAll &= My.Resources.MyResources.ReString_CRI & " R1" & Separator & "---" & vbCrLf
                 TextAll &= My.Resources.MyResources.ReString_CRI & " R2" & Separator & "---" & vbCrLf
@@ -974,22 +974,22 @@ Public Class frm_Memory
                 TextAll &= My.Resources.MyResources.ReString_CRI & " R14" & Separator & "---" & vbCrLf
                 TextAll &= My.Resources.MyResources.ReString_CRI & " R15" & Separator & "---" & vbCrLf
             Else
-                TextAll &= My.Resources.MyResources.ReString_CRI & " Ra" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ra, -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R1" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(0), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R2" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(1), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R3" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(2), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R4" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(3), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R5" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(4), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R6" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(5), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R7" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(6), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R8" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(7), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R9" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(8), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R10" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(9), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R11" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(10), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R12" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(11), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R13" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(12), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R14" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(13), -100, 100, 1) & vbCrLf
-                TextAll &= My.Resources.MyResources.ReString_CRI & " R15" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(14), -100, 100, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " Ra" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ra, LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R1" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(0), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R2" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(1), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R3" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(2), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R4" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(3), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R5" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(4), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R6" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(5), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R7" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(6), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R8" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(7), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R9" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(8), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R10" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(9), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R11" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(10), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R12" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(11), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R13" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(12), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R14" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(13), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
+                TextAll &= My.Resources.MyResources.ReString_CRI & " R15" & Separator & StringConvert_forCSV(MonitorValue.ColorRenditionIndexes.Ri(14), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1) & vbCrLf
             End If
 
             TextAll &= vbCrLf
@@ -999,11 +999,11 @@ Public Class frm_Memory
                 ' Written only for C7000 or debug mode: 81 rows at 5 nm, a blank line, then 401
                 ' rows at 1 nm. The limits span the full Double range, so every value is within
                 ' them.
-                For SpectralCount = 0 To 80
+                For SpectralCount = 0 To WAVELENGTH_5NM_COUNT - 1
                     TextAll &= My.Resources.MyResources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.MyResources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_5nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
                 Next SpectralCount
                 TextAll &= vbCrLf
-                For SpectralCount = 0 To 400
+                For SpectralCount = 0 To WAVELENGTH_1NM_COUNT - 1
                     TextAll &= My.Resources.MyResources.ReString_SpectralData & " " & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Wavelength, Double.MinValue, Double.MaxValue, 0) & My.Resources.MyResources.ReString_nm & Separator & StringConvert_forCSV(MonitorValue.Spectrum_1nmStep.Value(SpectralCount).Intensity, Double.MinValue, Double.MaxValue, 12) & vbCrLf
                 Next SpectralCount
             End If

@@ -109,13 +109,13 @@ Public Class frm_MemorySelect
 
                             ' Readings above this value are shown as "---K" rather than formatted.
                             ' Example item: "LAMP_003_02" + angle unit + "_---K".
-                            If MeasResult.Tcp > 2300000 Then
+                            If MeasResult.Tcp > CALCUL_NG_CHK_VALUE Then
                                 Str = Str & "_---K"
                             Else
                                 If MeasResult.MeasMode = MEAS_MODE.MODE_AMBIENT Then
-                                    Str = Str & "_" & StringConvert(CSng(MeasResult.Tcp), LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
+                                    Str = Str & "_" & StringConvert(MeasResult.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
                                 Else
-                                    Str = Str & "_" & StringConvert(CSng(MeasResult.Tcp), LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
+                                    Str = Str & "_" & StringConvert(MeasResult.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
                                 End If
                             End If
 
@@ -243,11 +243,11 @@ Public Class frm_MemorySelect
                     ' Example: a maximum at SpectralCount 175 gives PeakWL 555. The strict
                     ' less-than keeps the first of equal peaks, and if no sample is above zero
                     ' PeakWL keeps its earlier value.
-                    For SpectralCount = 0 To 400
+                    For SpectralCount = 0 To WAVELENGTH_1NM_COUNT - 1
                         WaveValue = Change_Binary2Single(753 + (SpectralCount * 4))
                         If PeakValue < WaveValue Then
                             PeakValue = WaveValue
-                            PresetValue.PeakWL = 380 + SpectralCount
+                            PresetValue.PeakWL = WAVELENGTH_MIN + SpectralCount
                         End If
                     Next SpectralCount
 

@@ -1,7 +1,7 @@
 Public Class frm_PresetEdit_C700
 
     Private Sub frm_PresetEdit_C700_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Timer_ValueCheck.Interval = 200
+        Me.Timer_ValueCheck.Interval = INPUT_CHECK_INTERVAL
         Me.Timer_ValueCheck.Enabled = True
     End Sub
 

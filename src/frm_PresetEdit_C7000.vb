@@ -21,9 +21,9 @@ Public Class frm_PresetEdit_C7000
         ' A value of 2300000 or more marks "no value" and is shown as "---". In every field, "---"
         ' enables OK, and on focus loss it is skipped as non-numeric, so the stored value stays
         ' unchanged.
-        If (PresetValue.Tcp.Tcp < 2300000.0F) Then
+        If (PresetValue.Tcp.Tcp < CALCUL_NG_CHK_VALUE) Then
             TextBox_Tcp.Text = StringConvert(PresetValue.Tcp.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "")
-            TextBox_Duv.Text = StringConvert(PresetValue.Tcp.Delta_uv, -0.1F, +0.1F, 4, "")
+            TextBox_Duv.Text = StringConvert(PresetValue.Tcp.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4, "")
             TextBox_Y.Text = StringConvert(PresetValue.TristimulusValue.Y_Value, 0, 200000, 4, "")
         Else
             TextBox_Tcp.Text = "---"
@@ -31,7 +31,7 @@ Public Class frm_PresetEdit_C7000
             TextBox_Y.Text = "---"
         End If
 
-        TextBox_Peak.Text = StringConvert(PresetValue.PeakWL, 380, 780, 0, "")
+        TextBox_Peak.Text = StringConvert(PresetValue.PeakWL, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "")
         ' Setting index 0 raises SelectedIndexChanged, which fills TextBox_CRI with Ra.
         Combo_CRI.SelectedIndex = 0
 
@@ -43,7 +43,7 @@ Public Class frm_PresetEdit_C7000
             Label11.Visible = True
             TextBox_PPFD.Visible = True
 
-            TextBox_PPFD.Text = StringConvert(PresetValue.PPFD, 0, 9999.9F, 1, "")
+            TextBox_PPFD.Text = StringConvert(PresetValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1, "")
 
         Else
             'Rearrange form
@@ -175,7 +175,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_Duv_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Duv.LostFocus
         With TextBox_Duv
             If IsNumeric(.Text) Then
-                If (-0.1F <= CSng(.Text) And 0.1F >= CSng(.Text)) Then
+                If (LIMITO_LOW_DUV <= CSng(.Text) And LIMITO_HIGH_DUV >= CSng(.Text)) Then
                     .BackColor = Color.FromArgb(255, 255, 192)
                     PresetValue.Tcp.Delta_uv = CSng(.Text)
                     CalculBack_PresetValue(DegType, PresetValue)
@@ -198,7 +198,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_Duv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Duv.TextChanged
         With TextBox_Duv
             If IsNumeric(.Text) Then
-                Button_OK.Enabled = (-0.1F <= CSng(.Text) And 0.1F >= CSng(.Text))
+                Button_OK.Enabled = (LIMITO_LOW_DUV <= CSng(.Text) And LIMITO_HIGH_DUV >= CSng(.Text))
             Else
                 Button_OK.Enabled = (.Text <> "")
             End If
@@ -271,7 +271,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_Peak_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Peak.LostFocus
         With TextBox_Peak
             If IsNumeric(.Text) Then
-                If (380 <= CSng(.Text) And 780 >= CSng(.Text)) Then
+                If (LIMITO_LOW_PEAKWL <= CSng(.Text) And LIMITO_HIGH_PEAKWL >= CSng(.Text)) Then
                     .BackColor = Color.FromArgb(255, 255, 192)
                     PresetValue.PeakWL = CSng(.Text)
                     CalculBack_PresetValue(DegType, PresetValue)
@@ -294,7 +294,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_Peak_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Peak.TextChanged
         With TextBox_Peak
             If IsNumeric(.Text) Then
-                Button_OK.Enabled = (380 <= CSng(.Text) And 780 >= CSng(.Text))
+                Button_OK.Enabled = (LIMITO_LOW_PEAKWL <= CSng(.Text) And LIMITO_HIGH_PEAKWL >= CSng(.Text))
             Else
                 Button_OK.Enabled = (.Text <> "")
             End If
@@ -306,14 +306,14 @@ Public Class frm_PresetEdit_C7000
         ' Index 0 is Ra, and index k is Ri(k - 1). The 16 list items therefore cover Ri(0) to
         ' Ri(14); for example, index 3 shows Ri(2).
         If Combo_CRI.SelectedIndex = 0 Then
-            If (PresetValue.CRI.Ra < 2300000.0F) Then
-                TextBox_CRI.Text = StringConvert(PresetValue.CRI.Ra, -100, 100, 1, "")
+            If (PresetValue.CRI.Ra < CALCUL_NG_CHK_VALUE) Then
+                TextBox_CRI.Text = StringConvert(PresetValue.CRI.Ra, LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
             Else
                 TextBox_CRI.Text = "---"
             End If
         Else
-            If (PresetValue.CRI.Ri(Combo_CRI.SelectedIndex - 1) < 2300000.0F) Then
-                TextBox_CRI.Text = StringConvert(PresetValue.CRI.Ri(Combo_CRI.SelectedIndex - 1), -100, 100, 1, "")
+            If (PresetValue.CRI.Ri(Combo_CRI.SelectedIndex - 1) < CALCUL_NG_CHK_VALUE) Then
+                TextBox_CRI.Text = StringConvert(PresetValue.CRI.Ri(Combo_CRI.SelectedIndex - 1), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
             Else
                 TextBox_CRI.Text = "---"
             End If
@@ -336,7 +336,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_CRI_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CRI.LostFocus
         With TextBox_CRI
             If IsNumeric(.Text) Then
-                If (-100 <= CSng(.Text) And 100 >= CSng(.Text)) Then
+                If (LIMITO_LOW_CRI <= CSng(.Text) And LIMITO_HIGH_CRI >= CSng(.Text)) Then
                     .BackColor = Color.FromArgb(255, 255, 192)
                     ' The CRI entry that gets written is chosen by the list index at focus loss,
                     ' using the same mapping: 0 writes Ra, k writes Ri(k - 1).
@@ -365,7 +365,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_CRI_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CRI.TextChanged
         With TextBox_CRI
             If IsNumeric(.Text) Then
-                Button_OK.Enabled = (-100 <= CSng(.Text) And 100 >= CSng(.Text))
+                Button_OK.Enabled = (LIMITO_LOW_CRI <= CSng(.Text) And LIMITO_HIGH_CRI >= CSng(.Text))
             Else
                 Button_OK.Enabled = (.Text <> "")
             End If
@@ -389,7 +389,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_PPFD_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_PPFD.LostFocus
         With TextBox_PPFD
             If IsNumeric(.Text) Then
-                If (0 <= CSng(.Text) And 9999.9F >= CSng(.Text)) Then
+                If (LIMITO_LOW_PPFD <= CSng(.Text) And LIMITO_HIGH_PPFD >= CSng(.Text)) Then
                     .BackColor = Color.FromArgb(255, 255, 192)
                     PresetValue.PPFD = CSng(.Text)
                     CalculBack_PresetValue(DegType, PresetValue)
@@ -412,7 +412,7 @@ Public Class frm_PresetEdit_C7000
     Private Sub TextBox_PPFD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_PPFD.TextChanged
         With TextBox_PPFD
             If IsNumeric(.Text) Then
-                Button_OK.Enabled = (0 <= CSng(.Text) And 9999.9F >= CSng(.Text))
+                Button_OK.Enabled = (LIMITO_LOW_PPFD <= CSng(.Text) And LIMITO_HIGH_PPFD >= CSng(.Text))
             Else
                 Button_OK.Enabled = (.Text <> "")
             End If
@@ -421,26 +421,26 @@ Public Class frm_PresetEdit_C7000
 
     Private Sub Button_Memory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Memory.Click
         Dim frmMemory As New frm_MemorySelect
-        ReDim frmMemory.PresetValue.CRI.Ri(14)
+        ReDim frmMemory.PresetValue.CRI.Ri(CRI_COUNT - 1)
         frmMemory.PresetValue = PresetValue
         ' Only OK replaces the current preset; Cancel keeps the edits made so far.
         If frmMemory.ShowDialog = Windows.Forms.DialogResult.OK Then
             PresetValue = frmMemory.PresetValue
             ' As in Load, setting the index raises the handler that rewrites SelectList as 1 or 0.
             ComboBox_PresetActive.SelectedIndex = IIf(PresetValue.SelectList = 0, 1, 0)
-            If (PresetValue.Tcp.Tcp < 2300000.0F) Then
+            If (PresetValue.Tcp.Tcp < CALCUL_NG_CHK_VALUE) Then
                 TextBox_Tcp.Text = StringConvert(PresetValue.Tcp.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "")
-                TextBox_Duv.Text = StringConvert(PresetValue.Tcp.Delta_uv, -0.1F, +0.1F, 4, "")
+                TextBox_Duv.Text = StringConvert(PresetValue.Tcp.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4, "")
                 TextBox_Y.Text = StringConvert(PresetValue.TristimulusValue.Y_Value, 0, 200000, 4, "")
             Else
                 TextBox_Tcp.Text = "---"
                 TextBox_Duv.Text = "---"
                 TextBox_Y.Text = "---"
             End If
-            TextBox_Peak.Text = StringConvert(PresetValue.PeakWL, 380, 780, 0, "")
+            TextBox_Peak.Text = StringConvert(PresetValue.PeakWL, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "")
             ' The PPFD box is refreshed even while it is hidden, so it always matches the loaded
             ' preset.
-            TextBox_PPFD.Text = StringConvert(PresetValue.PPFD, 0, 9999.9F, 1, "")
+            TextBox_PPFD.Text = StringConvert(PresetValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1, "")
 
             ' The handler is called directly because the CRI index does not change here, so no
             ' event would refresh TextBox_CRI with the newly loaded values.
