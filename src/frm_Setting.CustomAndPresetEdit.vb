@@ -100,7 +100,7 @@ Partial Public Class frm_Setting
                         Case 0
                             Error_Code = .CommandCtr_String("GSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 1
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             ' The Y axis reply uses two digits, while the other settings use one.
                             Combo_YAxis_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 2))
 
@@ -108,28 +108,28 @@ Partial Public Class frm_Setting
                         Case 2
                             Error_Code = .CommandCtr_String("POr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 3
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             Combo_AutoPowerOff_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))
 
                             'LCD back light 밝기.
                         Case 4
                             Error_Code = .CommandCtr_String("BLr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 5
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             Combo_BacklightBrightness_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))
 
                             '조명 자동 OFF
                         Case 6
                             Error_Code = .CommandCtr_String("BDr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 7
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             Combo_BacklightOffTime_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))
 
                             '언어선택
                         Case 8
                             Error_Code = .CommandCtr_String("LGr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 9
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             Combo_Language_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))
 
                             '광량단위
@@ -142,7 +142,7 @@ Partial Public Class frm_Setting
                             Error_Code = .CommandCtr_String("IUr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
                         Case 12
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
                             Combo_LightUnit_C7000.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))
 
                     End Select
@@ -229,7 +229,7 @@ Partial Public Class frm_Setting
             With USBCtr
                 For j = 0 To 1
                     Combo_PresetEditSelect_C700(j).Items.Clear()
-                    For i = 1 To 19
+                    For i = 1 To PRESET_COUNT_C700
                         ' Reads list j, preset i, with the preset as two digits. For example, list
                         ' 1, preset 7 sends "EPr,1,07,0".
                         Error_Code = .CommandCtr_String("EPr," & (j).ToString("D1") & "," & (i).ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
@@ -279,7 +279,7 @@ Partial Public Class frm_Setting
 
     Private Sub Button_Edit_C700_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim FormEdit As frm_PresetEdit_C700 = New frm_PresetEdit_C700
-        Dim dTemp As Integer = 0
+        Dim i As Integer = 0
         Dim MenuNumber As Integer
 
         ' The button's Tag selects the list, so one handler serves both edit buttons.
@@ -338,12 +338,12 @@ Partial Public Class frm_Setting
                 ' presets whose SelectList is 1, so positions there do not match preset numbers.
                 Combo_PresetSelect_C700(MenuNumber).Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
-                For dTemp = 1 To 19
+                For i = 1 To PRESET_COUNT_C700
 
-                    Combo_PresetEditSelect_C700(MenuNumber).Items.Add(dTemp.ToString("D2") & " " & Preset_C700(MenuNumber, dTemp - 1).Title)
+                    Combo_PresetEditSelect_C700(MenuNumber).Items.Add(i.ToString("D2") & " " & Preset_C700(MenuNumber, i - 1).Title)
 
-                    If Preset_C700(MenuNumber, dTemp - 1).SelectList = 1 Then
-                        Combo_PresetSelect_C700(MenuNumber).Items.Add(dTemp.ToString("D2") & " " & Preset_C700(MenuNumber, dTemp - 1).Title)
+                    If Preset_C700(MenuNumber, i - 1).SelectList = 1 Then
+                        Combo_PresetSelect_C700(MenuNumber).Items.Add(i.ToString("D2") & " " & Preset_C700(MenuNumber, i - 1).Title)
                     End If
                 Next
 
@@ -353,9 +353,9 @@ Partial Public Class frm_Setting
                 Else
                     ' Finds the chosen preset by the two-digit number at the start of each item
                     ' rather than by its position.
-                    For dTemp = 1 To Combo_PresetSelect_C700(MenuNumber).Items.Count
-                        If PresetSelected_C700(MenuNumber) = Integer.Parse(Combo_PresetSelect_C700(MenuNumber).Items(dTemp).ToString.Substring(0, 2)) Then
-                            Combo_PresetSelect_C700(MenuNumber).SelectedIndex = dTemp
+                    For i = 1 To Combo_PresetSelect_C700(MenuNumber).Items.Count
+                        If PresetSelected_C700(MenuNumber) = Integer.Parse(Combo_PresetSelect_C700(MenuNumber).Items(i).ToString.Substring(0, 2)) Then
+                            Combo_PresetSelect_C700(MenuNumber).SelectedIndex = i
                             Exit For
                         End If
                     Next
@@ -375,28 +375,28 @@ Partial Public Class frm_Setting
     End Sub
 
     Private Sub Combo_PresetEditSelect_C700_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim dPresetNumber As Integer
+        Dim MenuNumber As Integer
         Dim Error_Code As Long = 0
 
         ' The Tag selects which list raised the event, so one handler serves both combos.
-        dPresetNumber = CInt(CType(sender, System.Windows.Forms.ComboBox).Tag)
+        MenuNumber = CInt(CType(sender, System.Windows.Forms.ComboBox).Tag)
 
-        Group_PresetInforC700(dPresetNumber).Text = CStr(Combo_PresetEditSelect_C700(dPresetNumber).SelectedItem)
+        Group_PresetInforC700(MenuNumber).Text = CStr(Combo_PresetEditSelect_C700(MenuNumber).SelectedItem)
 
-        With Preset_C700(dPresetNumber, Combo_PresetEditSelect_C700(dPresetNumber).SelectedIndex)
+        With Preset_C700(MenuNumber, Combo_PresetEditSelect_C700(MenuNumber).SelectedIndex)
 
-            Label_PresetList_C700(dPresetNumber).Text = CStr(IIf(.SelectList = 0, My.Resources.MyResources.ReString_Disable, My.Resources.MyResources.ReString_Enable))
-            Label_PresetTcp_C700(dPresetNumber).Text = .TargetCCT.ToString
-            Label_Preset_LB(dPresetNumber).Text = CStr(.LB_Value.ToString("F0"))
+            Label_PresetList_C700(MenuNumber).Text = CStr(IIf(.SelectList = 0, My.Resources.MyResources.ReString_Disable, My.Resources.MyResources.ReString_Enable))
+            Label_PresetTcp_C700(MenuNumber).Text = .TargetCCT.ToString
+            Label_Preset_LB(MenuNumber).Text = .LB_Value.ToString("F0")
             ' Shows the magnitude and moves the sign into the unit label. For example, -2.5
             ' displays as "2.5" with "G", and 0 gets no unit.
-            Label_Preset_CC(dPresetNumber).Text = (Math.Abs(.CC_Value)).ToString("F1")
+            Label_Preset_CC(MenuNumber).Text = (Math.Abs(.CC_Value)).ToString("F1")
             If .CC_Value = 0.0 Then
-                Label_CC_Unit(dPresetNumber).Text = ""
+                Label_CC_Unit(MenuNumber).Text = ""
             ElseIf .CC_Value < 0.0 Then
-                Label_CC_Unit(dPresetNumber).Text = "G"
+                Label_CC_Unit(MenuNumber).Text = "G"
             Else
-                Label_CC_Unit(dPresetNumber).Text = "M"
+                Label_CC_Unit(MenuNumber).Text = "M"
             End If
 
         End With
@@ -413,7 +413,7 @@ Partial Public Class frm_Setting
         If ModelType <> MODEL_CODE.MODEL_C7000 Then
 
             For type As Integer = 0 To 1
-                For dNum = 1 To 19
+                For dNum = 1 To PRESET_COUNT_C700
 
                     With Preset_C700(type, dNum - 1)
                         '보낼 타이틀 설정
@@ -430,7 +430,7 @@ Partial Public Class frm_Setting
                         ' The target CCT is sent in tens as four digits, so 5600 becomes "0560".
                         ' CInt rounds half to even, so 5605 also sends "0560" and reads back as
                         ' 5600.
-                        TempCommand = "EPw," & CStr(type.ToString("D1")) & "," & dNum.ToString("D2") & ",0," & .SelectList.ToString("D1") & "," & Title & "," & CInt(.TargetCCT / 10.0).ToString("D4") & ","
+                        TempCommand = "EPw," & type.ToString("D1") & "," & dNum.ToString("D2") & ",0," & .SelectList.ToString("D1") & "," & Title & "," & CInt(.TargetCCT / 10.0).ToString("D4") & ","
                         CommSet_String(TempCommand)
                         CommSet_Single2Binary(.LB_Value)
                         CommSet_Separator()
@@ -468,7 +468,7 @@ Partial Public Class frm_Setting
             With USBCtr
 
                 For type = 0 To 1
-                    For dNum = 1 To 5
+                    For dNum = 1 To PRESET_COUNT_C7000
 
                         Error_Code = .CommandCtr_String("EPr," & (type).ToString("D1") & "," & dNum.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         If Error_Code <> 0 Then
@@ -488,7 +488,7 @@ Partial Public Class frm_Setting
                             .TristimulusValue.Y_Value = Change_Binary2Double(39)
                             .PeakWL = Change_Binary2Single(48)
                             .CRI.Ra = Change_Binary2Single(53)
-                            For j = 0 To 14
+                            For j = 0 To CRI_COUNT - 1
                                 ' The 15 Ri values sit 5 apart, from offset 58 to 128, and end
                                 ' just before the optional PPFD field.
                                 .CRI.Ri(j) = Change_Binary2Single(58 + (j * 5))
@@ -509,7 +509,7 @@ Partial Public Class frm_Setting
                 ' Both edit combos are rebuilt here from the array, one per list.
                 Combo_PresetEditSelect_C7000_2D.Items.Clear()
                 Combo_PresetEditSelect_C7000_10D.Items.Clear()
-                For dNum = 1 To 5
+                For dNum = 1 To PRESET_COUNT_C7000
                     '프리셋 선택화면 Combobox 설정.
                     Combo_PresetEditSelect_C7000_2D.Items.Add(dNum.ToString("D2") & " " & Preset_C7000(0, dNum - 1).Title)
                     Combo_PresetEditSelect_C7000_10D.Items.Add(dNum.ToString("D2") & " " & Preset_C7000(1, dNum - 1).Title)
@@ -539,7 +539,7 @@ Partial Public Class frm_Setting
         MenuNumber = CInt(CType(sender, System.Windows.Forms.Button).Tag)
 
         With FormEdit
-            .PresetValue.CRI.Ri = New Single(14) {}
+            .PresetValue.CRI.Ri = New Single(CRI_COUNT - 1) {}
             .Label_PresetNumber.Text = (Combo_PresetEditSelect_C7000(MenuNumber).SelectedIndex + 1).ToString("D2")
             .PresetValue = Preset_C7000(MenuNumber, Combo_PresetEditSelect_C7000(MenuNumber).SelectedIndex)
             .DegType = CType(MenuNumber, DEG_TYPE)
@@ -564,7 +564,7 @@ Partial Public Class frm_Setting
                 Combo_PresetSelect_C7000(MenuNumber).Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
                 Dim i As Integer
-                For i = 1 To 5
+                For i = 1 To PRESET_COUNT_C7000
 
                     Combo_PresetEditSelect_C7000(MenuNumber).Items.Add(i.ToString("D2") & " " & Preset_C7000(MenuNumber, i - 1).Title)
 
@@ -602,15 +602,15 @@ Partial Public Class frm_Setting
 
     Private Sub Combo_PresetEditSelect_C7000_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim dPresetNumber As Integer
+        Dim MenuNumber As Integer
         Dim Error_Code As Long = 0
 
-        dPresetNumber = CInt(CType(sender, System.Windows.Forms.ComboBox).Tag)
+        MenuNumber = CInt(CType(sender, System.Windows.Forms.ComboBox).Tag)
 
-        Group_PresetInforC7000(dPresetNumber).Text = CStr(Combo_PresetEditSelect_C7000(dPresetNumber).SelectedItem)
+        Group_PresetInforC7000(MenuNumber).Text = CStr(Combo_PresetEditSelect_C7000(MenuNumber).SelectedItem)
 
-        CalculBack_PresetValue(CType(dPresetNumber, DEG_TYPE), Preset_C7000(dPresetNumber, Combo_PresetEditSelect_C7000(dPresetNumber).SelectedIndex))
-        Label_PresetInfor(dPresetNumber).Text = Monitor_PresetValue(Preset_C7000(dPresetNumber, Combo_PresetEditSelect_C7000(dPresetNumber).SelectedIndex), True)
+        CalculBack_PresetValue(CType(MenuNumber, DEG_TYPE), Preset_C7000(MenuNumber, Combo_PresetEditSelect_C7000(MenuNumber).SelectedIndex))
+        Label_PresetInfor(MenuNumber).Text = Monitor_PresetValue(Preset_C7000(MenuNumber, Combo_PresetEditSelect_C7000(MenuNumber).SelectedIndex), True)
 
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public Class frm_Setting
 
         If ModelType = MODEL_CODE.MODEL_C7000 Then
             For i As Integer = 0 To 1
-                For j As Integer = 1 To 5
+                For j As Integer = 1 To PRESET_COUNT_C7000
                     Command.Length = 0
                     Dim data As String = Preset_C7000(i, j - 1).Title
 
@@ -126,7 +126,7 @@ Partial Public Class frm_Setting
                             Index += 1
                         End If
                     Case 3
-                        ResString = .Binary2String(Response).ToString
+                        ResString = .Binary2String(Response)
                         ' Only the first character is used, as the combo index. A non-digit here
                         ' makes Integer.Parse throw.
                         Combo_ViewAngle.SelectedIndex = Integer.Parse(ResString.Substring(0, 1))

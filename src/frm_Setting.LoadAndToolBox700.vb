@@ -11,10 +11,10 @@ Partial Public Class frm_Setting
         '-------------------------------------------------------------------------
         ''CRI用の配列を初期化
         '-------------------------------------------------------------------------
-        For lcnt = 0 To 4
+        For lcnt = 0 To PRESET_COUNT_C7000 - 1
             ' Each of the 5 presets in both rows gets a 15-element array (indices 0 to 14).
-            Preset_C7000(0, lcnt).CRI.Ri = New Single(14) {}
-            Preset_C7000(1, lcnt).CRI.Ri = New Single(14) {}
+            Preset_C7000(0, lcnt).CRI.Ri = New Single(CRI_COUNT - 1) {}
+            Preset_C7000(1, lcnt).CRI.Ri = New Single(CRI_COUNT - 1) {}
         Next
 
         ' Each array pairs two controls. Index 0 is digital or 2-degree and index 1 is film or
@@ -85,7 +85,7 @@ Partial Public Class frm_Setting
 
         ' The timer is started only after initialisation, so the 200 ms input check never runs
         ' while the form is still loading.
-        Check_InputValue_Timer.Interval = 200
+        Check_InputValue_Timer.Interval = INPUT_CHECK_INTERVAL
         Check_InputValue_Timer.Enabled = True
 
     End Sub
@@ -224,7 +224,7 @@ Partial Public Class frm_Setting
                             ''EEPROMプリセットメモリー情報取得(0, 1-19)
                             Combo_PresetSelectDigi_C700.Items.Clear()
                             Combo_PresetSelectDigi_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
-                            For lcnt = 1 To 19
+                            For lcnt = 1 To PRESET_COUNT_C700
                                 ' The slot is written with two digits, e.g. slot 5 sends
                                 ' "EPr,0,05,0".
                                 lres = .CommandCtr_String("EPr,0," & lcnt.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
@@ -250,7 +250,7 @@ Partial Public Class frm_Setting
                             lres = .CommandCtr_String("SPr,0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 4
                             ''プリセット選択情報反映
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
 
                             ' Setting SelectedIndex below raises the selection handler, which
                             ' writes PresetSelected_C700 again from the chosen item.
@@ -274,7 +274,7 @@ Partial Public Class frm_Setting
                             ''EEPROMプリセットメモリー情報取得(1, 1-19)
                             Combo_PresetSelectFilm_C700.Items.Clear()
                             Combo_PresetSelectFilm_C700.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
-                            For lcnt = 1 To 19
+                            For lcnt = 1 To PRESET_COUNT_C700
                                 lres = .CommandCtr_String("EPr,1," & lcnt.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                                 If lres = 0 Then
                                     If Response.Data(10) = &H31 Then
@@ -290,7 +290,7 @@ Partial Public Class frm_Setting
                             lres = .CommandCtr_String("SPr,1", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 7
                             ''プリセット選択情報反映
-                            ResString = .Binary2String(Response).ToString
+                            ResString = .Binary2String(Response)
 
                             PresetSelected_C700(1) = Integer.Parse(ResString)
 

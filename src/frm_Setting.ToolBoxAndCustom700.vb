@@ -225,7 +225,7 @@ Partial Public Class frm_Setting
                             Combo_PresetSelect2deg_C7000.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
                             '2°モードプリセットタイトル取得 USBコマンド-EPr,0,xx,0(0:1:,0)は eCommand=CMD_NORMAL
-                            For step_comb = 1 To 5
+                            For step_comb = 1 To PRESET_COUNT_C7000
                                 com_seq = .CommandCtr_String("EPr,0," & step_comb.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
                                 ' Leaving the For here carries the nonzero com_seq to the Do
@@ -254,7 +254,7 @@ Partial Public Class frm_Setting
                             com_seq = .CommandCtr_String("SPr,0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
                         Case 2
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             ' 0 means no preset and selects the "none" entry at index 0.
                             PresetSelected_C7000(0) = Int32.Parse(ResString)
                             If (PresetSelected_C7000(0) = 0) Then
@@ -278,7 +278,7 @@ Partial Public Class frm_Setting
                             Combo_PresetSelect10deg_C7000.Items.Add(My.Resources.MyResources.ReString_PresetNoneSelect)
 
                             '10°モードプリセットタイトル取得 USBコマンド-EPr,1,xx,0(0:1:,0)は eCommand=CMD_NORMAL
-                            For step_comb = 1 To 5
+                            For step_comb = 1 To PRESET_COUNT_C7000
                                 com_seq = .CommandCtr_String("EPr,1," & step_comb.ToString("D2") & ",0", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
                                 If (com_seq <> 0) Then
@@ -300,7 +300,7 @@ Partial Public Class frm_Setting
                             com_seq = .CommandCtr_String("SPr,1", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
 
                         Case 5
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             PresetSelected_C7000(1) = Int32.Parse(ResString)
                             If (PresetSelected_C7000(1) = 0) Then
                                 Combo_PresetSelect10deg_C7000.SelectedIndex = 0
@@ -325,13 +325,13 @@ Partial Public Class frm_Setting
                             '測定時間取得 USBコマンド-AMr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("AMr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 9
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_ExposureTime.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
                         Case 10
                             'シャッタースピード取得 USBコマンド-SSr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("SSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 11
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             ' The device reports a 1-based two-digit index at offset 2, so "05"
                             ' selects index 4. Set_ToolBox_7000 adds the 1 back.
                             Combo_ShutterSpeed.SelectedIndex = Int32.Parse(ResString.Substring(2, 2)) - 1
@@ -431,7 +431,7 @@ Partial Public Class frm_Setting
         Else
             ' The slot number comes from the item prefix; for example, "03 Title" gives 3.
             ' Set_ToolBox_7000 sends it back as "SPw,0,03" or "SPw,1,03".
-            PresetSelected_C7000(ComponetID) = CType(Int32.Parse(CStr(Combo_PresetSelect_C7000(ComponetID).SelectedItem).Substring(0, 2)), Integer)
+            PresetSelected_C7000(ComponetID) = Int32.Parse(CStr(Combo_PresetSelect_C7000(ComponetID).SelectedItem).Substring(0, 2))
         End If
 
     End Sub
@@ -461,7 +461,7 @@ Partial Public Class frm_Setting
                             'シャッタースピード設定取得 USBコマンド-SSr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("SSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 1
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             'シャッタースピード
                             Combo_ShutterSpeedStep_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
@@ -469,7 +469,7 @@ Partial Public Class frm_Setting
                             'L/B刻み設定取得 USBコマンド-LSr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("LSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 3
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             'L/B刻み
                             Combo_LBStep_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
@@ -477,7 +477,7 @@ Partial Public Class frm_Setting
                             'レンズフィルタ取得 USBコマンド-CMr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("CMr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 5
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             'レンズフィルタ
                             Combo_LensFilter.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
@@ -485,7 +485,7 @@ Partial Public Class frm_Setting
                             'ライトフィルタ取得 USBコマンド-LMr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("LMr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 7
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             'アンバー変換
                             Combo_LightFilter.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
@@ -493,7 +493,7 @@ Partial Public Class frm_Setting
                             'WL校正設定取得 USBコマンド-WSr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("WSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 9
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_WB_LB.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
                             Combo_WB_CC.SelectedIndex = Int32.Parse(ResString.Substring(2, 1))
 
@@ -505,7 +505,7 @@ Partial Public Class frm_Setting
                             'IU取得 USBコマンド-IUr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("IUr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 12
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_LightUnit_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
                         Case 13
@@ -632,26 +632,26 @@ Partial Public Class frm_Setting
                             '測定条件取得 USBコマンド-GSr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("GSr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 1
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_YAxis_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 2))
                         Case 2
                             '電源OFFタイマー取得 USBコマンド-POr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("POr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 3
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_AutoPowerOff_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
                         Case 4
                             'バックライト輝度取得 USBコマンド-BLr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("BLr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 5
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_BacklightBrightness_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
                         Case 6
                             'バックライト有効時間取得 USBコマンド-BDr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("BDr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 7
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             ' The device value is offset by 2 from the list index; for example, a
                             ' reply of "3" selects index 1.
                             Combo_BacklightOffTime_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1)) - 2
@@ -660,7 +660,7 @@ Partial Public Class frm_Setting
                             '言語選択取得 USBコマンド-LGr は eCommand=CMD_NORMAL
                             com_seq = .CommandCtr_String("LGr", Response, Class_USBCtr.ERROR_TYPE.ERR_CHECK, Class_USBCtr.CMD_TYPE.CMD_NORMAL)
                         Case 9
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             Combo_Language_C700.SelectedIndex = Int32.Parse(ResString.Substring(0, 1))
 
                         Case 10
@@ -676,7 +676,7 @@ Partial Public Class frm_Setting
                             End If
                         Case 11
                             'ラジオメータータイプ・トリガー設定　登録は未実装
-                            ResString = .Binary2String(Response).ToString()
+                            ResString = .Binary2String(Response)
                             ' The first three characters are the Ctr and Std flags. A pair not
                             ' listed leaves the selection as it was. Setting SelectedIndex raises
                             ' Combo_RadioTrigger_SelectedIndexChanged, which enables or disables

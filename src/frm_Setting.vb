@@ -26,11 +26,11 @@ Partial Public Class frm_Setting
     ''' Bounds are upper indexes, so this holds 2 x 19 = 38 presets; loops must run 0 To 1 and 0 To
     ''' 18, or use UBound, to reach the last one.
     ''' </summary>
-    Private Preset_C700(1, 18) As StrucPreset_C700                          '설정창에서 프리셋에 대한 구조체 선언
+    Private Preset_C700(1, PRESET_COUNT_C700 - 1) As StrucPreset_C700                          '설정창에서 프리셋에 대한 구조체 선언
     ''' <summary>
     ''' Also upper bounds: 2 x 5 = 10 presets, indexed 0 To 1 and 0 To 4.
     ''' </summary>
-    Private Preset_C7000(1, 4) As StrucPreset_C7000
+    Private Preset_C7000(1, PRESET_COUNT_C7000 - 1) As StrucPreset_C7000
     ''' <summary>
     ''' Declared with upper bound 2, so it has three slots, indexes 0 To 2.
     ''' </summary>
