@@ -36,7 +36,7 @@ Partial Public Class frm_Monitor
             End Select
 
             '　色温度
-            If 2.3 * 1000 * 1000 < MonitorValue.ColorTemperature.Tcp Then
+            If CALCUL_NG_CHK_VALUE < MonitorValue.ColorTemperature.Tcp Then
                 ' A Tcp above 2,300,000 K is shown as "---K" without going through StringConvert.
                 ' The same reading in Make_TextC700 has no such cut-off and only gets the CCT
                 ' limits.
@@ -71,8 +71,8 @@ Partial Public Class frm_Monitor
             End If
             ' u' and v' are limited to 0 to 1 with four decimals and are appended after the prefix
             ' set in either branch.
-            StatusLabel_1976_u.Text &= StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0, 1.0, 4, "")
-            StatusLabel_1976_v.Text &= StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0, 1.0, 4, "")
+            StatusLabel_1976_u.Text &= StringConvert(MonitorValue.CIE1976Axis.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            StatusLabel_1976_v.Text &= StringConvert(MonitorValue.CIE1976Axis.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
 
             '　表示フォーマットを設定
             .ChartAreas.Item(0).AxisX.LabelStyle.Format = "#0.0"          '　x軸フォーマット
@@ -85,7 +85,7 @@ Partial Public Class frm_Monitor
             With .Series.Item(0)
                 ' Only the coordinates of the existing first point are moved, so the chart always
                 ' shows the one latest reading and never adds points.
-                .Points(0).XValue = CDbl(MonitorValue.CIE1976Axis.ud_Value)     '　ｘ座標
+                .Points(0).XValue = MonitorValue.CIE1976Axis.ud_Value           '　ｘ座標
                 .Points(0).YValues(0) = MonitorValue.CIE1976Axis.vd_Value       '　ｙ座標
             End With
 
@@ -101,7 +101,7 @@ Partial Public Class frm_Monitor
         ' Only ambient mode sets this flag, which selects the 1 to 200000 lx range and the
         ' illuminance wording. Every other mode, including an unknown one, keeps the exposure
         ' wording and units and the 20 to 20480 range.
-        Dim flagConvert As Boolean = False
+        Dim blnAmbient As Boolean = False
 
         '　ラベルを作成
         Dim Param_StrLx As String = ReString_Exposure
@@ -116,7 +116,7 @@ Partial Public Class frm_Monitor
         StatusLabel_C700Text_MeasMode.Text = ReString_MeasMode & " = "
         Select Case MonitorValue.MeasMode
             Case MEAS_MODE.MODE_AMBIENT         '　周囲
-                flagConvert = True
+                blnAmbient = True
                 StatusLabel_C700Text_MeasMode.Text = StatusLabel_C700Text_MeasMode.Text & ReString_MeasMode_Ambient
 
                 Param_StrLx = ReString_Illuminance
@@ -151,47 +151,47 @@ Partial Public Class frm_Monitor
             Label_C700Tcp.Text = Label_C700Tcp.Text & " = " & StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
         End If
         ' Δuv is limited to ±0.1 with four decimals.
-        Label_C700Duv.Text = ReString_Deltauv & " = " & StringConvert(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4, "")
+        Label_C700Duv.Text = ReString_Deltauv & " = " & StringConvert(MonitorValue.ColorTemperature.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4, "")
 
         '　照度
         If ftcdMonitor = FT_CD_CTR.FT_CD_DISABLE Then
-            If flagConvert = True Then
-                Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+            If blnAmbient = True Then
+                Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
             Else
-                Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+                Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
             End If
             Label_C700Fc.Text = ""
         Else
             Select Case IllumiUnit
                 Case ILLUMI_UNIT_TYPE.LX_FC
-                    If flagConvert = True Then
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+                    If blnAmbient = True Then
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         ' The foot-candle limits are the lux limits divided by 10.764 lx per fc: 1
                         ' lx gives 0.093 fc and 200000 lx gives 18580.607 fc. If one pair changes,
                         ' the other must change with it.
-                        Label_C700Fc.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
+                        Label_C700Fc.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                     Else
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         ' This is the same conversion for the non-ambient range: 20 lx is 1.858 fc
                         ' and 20480 lx is 1902.654 fc.
-                        Label_C700Fc.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
+                        Label_C700Fc.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                     End If
                 Case ILLUMI_UNIT_TYPE.LX_ONLY
-                    If flagConvert = True Then
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 1, 200000, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+                    If blnAmbient = True Then
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         Label_C700Fc.Text = ""
                     Else
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, 20, 20480, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         Label_C700Fc.Text = ""
                     End If
                 Case ILLUMI_UNIT_TYPE.FT_ONLY
-                    If flagConvert = True Then
+                    If blnAmbient = True Then
                         ' In foot-candle-only mode the fc value goes into the lux label and the
                         ' second label is cleared, so only one illuminance line is shown.
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                         Label_C700Fc.Text = ""
                     Else
-                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
+                        Label_C700Lx.Text = Param_StrLx & " = " & StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                         Label_C700Fc.Text = ""
                     End If
             End Select
@@ -215,7 +215,7 @@ Partial Public Class frm_Monitor
             ' is 12.5 daMK, shown with no decimal at step 1 and one decimal at step 2. An LBStep
             ' outside 0 to 2 leaves the label as it was for the previous reading.
             Case 0      '　MK単位
-                Label_C700LB.Text = ReString_LBIndex & " = " & StringConvert(MonitorValue.LB.Value, -500, 500, 0, ReString_UnitMK)
+                Label_C700LB.Text = ReString_LBIndex & " = " & StringConvert(MonitorValue.LB.Value, LIMITO_LOW_LB, LIMITO_HIGH_LB, 0, ReString_UnitMK)
             Case 1      '　daMK単位 整数
                 Label_C700LB.Text = ReString_LBIndex & " = " & StringConvert(MonitorValue.LB.Value / 10.0F, -50, 50, 0, ReString_UnitdaMK)
             Case 2      '　daMK単位 小数1桁
@@ -227,15 +227,15 @@ Partial Public Class frm_Monitor
             ' A zero CC gets no suffix. Negative values are shown by magnitude with "G" and
             ' positive ones with "M", so -2.5 is shown as 2.5 with G. Only the negative side has a
             ' text for out-of-range values: below -100 it shows "Under".
-            Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), -100, 100, 1, "")
+            Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "")
         ElseIf 0.0 > MonitorValue.CC.Value Then
             If -100.0 <= MonitorValue.CC.Value Then
-                Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), -100, 100, 1, "G")
+                Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "G")
             Else
                 Label_C700CC.Text = ReString_CCIndex & " = Under"
             End If
         Else
-            Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), -100, 100, 1, "M")
+            Label_C700CC.Text = ReString_CCIndex & " = " & StringConvert(Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "M")
         End If
 
         '　カメラフィルタ・照明フィルタ
@@ -259,22 +259,22 @@ Partial Public Class frm_Monitor
         Label_C700_CRI.Text = ReString_CRI
         ' Ri(0) to Ri(14) map to R1 to R15, so the array must hold at least 15 entries. All
         ' indexes share the -100 to 100 limits and one decimal.
-        Label_C700Ra.Text = "Ra = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ra, -100, 100, 1, "")
-        Label_C700R1.Text = "R1 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(0), -100, 100, 1, "")
-        Label_C700R2.Text = "R2 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(1), -100, 100, 1, "")
-        Label_C700R3.Text = "R3 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(2), -100, 100, 1, "")
-        Label_C700R4.Text = "R4 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(3), -100, 100, 1, "")
-        Label_C700R5.Text = "R5 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(4), -100, 100, 1, "")
-        Label_C700R6.Text = "R6 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(5), -100, 100, 1, "")
-        Label_C700R7.Text = "R7 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(6), -100, 100, 1, "")
-        Label_C700R8.Text = "R8 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(7), -100, 100, 1, "")
-        Label_C700R9.Text = "R9 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(8), -100, 100, 1, "")
-        Label_C700R10.Text = "R10 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(9), -100, 100, 1, "")
-        Label_C700R11.Text = "R11 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(10), -100, 100, 1, "")
-        Label_C700R12.Text = "R12 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(11), -100, 100, 1, "")
-        Label_C700R13.Text = "R13 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(12), -100, 100, 1, "")
-        Label_C700R14.Text = "R14 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(13), -100, 100, 1, "")
-        Label_C700R15.Text = "R15 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(14), -100, 100, 1, "")
+        Label_C700Ra.Text = "Ra = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ra, LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R1.Text = "R1 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(0), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R2.Text = "R2 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(1), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R3.Text = "R3 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(2), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R4.Text = "R4 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(3), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R5.Text = "R5 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(4), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R6.Text = "R6 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(5), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R7.Text = "R7 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(6), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R8.Text = "R8 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(7), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R9.Text = "R9 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(8), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R10.Text = "R10 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(9), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R11.Text = "R11 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(10), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R12.Text = "R12 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(11), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R13.Text = "R13 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(12), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R14.Text = "R14 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(13), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+        Label_C700R15.Text = "R15 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(14), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
 
     End Sub
 

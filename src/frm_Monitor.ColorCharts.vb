@@ -49,7 +49,7 @@ Partial Public Class frm_Monitor
                 StatusLabel_CR_Tcp.Text += " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Flash, LimitoHighCCT_Flash, 0, "K")
             End If
         Else
-            If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
+            If MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE Then
                 StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + "---K"
             ElseIf IsAmbient_MonitorValue() Then
                 StatusLabel_CR_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + StringConvert(MonitorValue.ColorTemperature.Tcp, LimitoLowCCT_Ambient, LimitoHighCCT_Ambient, 0, "K")
@@ -60,13 +60,13 @@ Partial Public Class frm_Monitor
         End If
 
         '■■■ Ra ■■■
-        If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
+        If MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE Then
             ' A Tcp above 2300000 is shown as "---" and every bar is set to zero, so no index is
             ' drawn for that reading.
             Chart_ColourRendering.Series(0).Points(15).Label = "---"
             Chart_ColourRendering.Series(0).Points(15).YValues(0) = 0
         Else
-            Chart_ColourRendering.Series(0).Points(15).Label = StringConvert(MonitorValue.ColorRenditionIndexes.Ra, -100, 100, 1, "")
+            Chart_ColourRendering.Series(0).Points(15).Label = StringConvert(MonitorValue.ColorRenditionIndexes.Ra, LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
             ' The label shows the value with one decimal within -100 to 100, but the bar height is
             ' held to 0 to 100. For example, an Ra of -12.3 gets the label -12.3 and an empty bar.
             If MonitorValue.ColorRenditionIndexes.Ra < 0 Then
@@ -79,15 +79,15 @@ Partial Public Class frm_Monitor
         End If
 
         '■■■ Ri ■■■
-        For i As Integer = 1 To 15
-            If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
+        For i As Integer = 1 To CRI_COUNT
+            If MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE Then
                 ' Ri(i - 1) is drawn at point 15 - i, so R1 lands on point 14 and R15 on point 0,
                 ' with Ra above them on point 15. The series therefore needs at least 16 points,
                 ' and the bars run from R15 up to Ra.
                 Chart_ColourRendering.Series(0).Points(15 - i).Label = "---"
                 Chart_ColourRendering.Series(0).Points(15 - i).YValues(0) = 0
             Else
-                Chart_ColourRendering.Series(0).Points(15 - i).Label = StringConvert(MonitorValue.ColorRenditionIndexes.Ri(i - 1), -100, 100, 1, "")
+                Chart_ColourRendering.Series(0).Points(15 - i).Label = StringConvert(MonitorValue.ColorRenditionIndexes.Ri(i - 1), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
                 If MonitorValue.ColorRenditionIndexes.Ri(i - 1) < 0 Then
                     Chart_ColourRendering.Series(0).Points(15 - i).YValues(0) = 0
                 ElseIf MonitorValue.ColorRenditionIndexes.Ri(i - 1) > 100 Then
@@ -156,7 +156,7 @@ Partial Public Class frm_Monitor
 
         Select Case MonitorValue.LBStep
             Case 0
-                StatusLabel_WB_LB.Text = My.Resources.MyResources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value, -500, 500, 0, My.Resources.MyResources.ReString_UnitMK)
+                StatusLabel_WB_LB.Text = My.Resources.MyResources.ReString_LBIndex + " = " + StringConvert(MonitorValue.LB.Value, LIMITO_LOW_LB, LIMITO_HIGH_LB, 0, My.Resources.MyResources.ReString_UnitMK)
             Case 1
                 ' Steps 1 and 2 show LB in tens, with step 1 using no decimals and step 2 using
                 ' one. For example, an LB of 125 becomes 12.5 in both.
@@ -169,17 +169,17 @@ Partial Public Class frm_Monitor
         ' A zero CC gets no G/M suffix. A negative CC shows its magnitude with G, and a positive
         ' CC shows it with M.
         If MonitorValue.CC.Value = 0 Then
-            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "")
+            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "")
         ElseIf MonitorValue.CC.Value < 0 Then
             ' A negative CC is formatted only down to -100. Anything lower is printed as "Under"
             ' instead of a number.
             If MonitorValue.CC.Value >= -100 Then
-                StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "G")
+                StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "G")
             Else
                 StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + "Under"
             End If
         Else
-            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), -100, 100, 1, "M")
+            StatusLabel_WB_CC.Text = My.Resources.MyResources.ReString_CCIndex + " = " + StringConvert(Math.Abs(MonitorValue.CC.Value), LIMITO_LOW_CC, LIMITO_HIGH_CC, 1, "M")
         End If
 
 
@@ -277,7 +277,7 @@ Partial Public Class frm_Monitor
         End Select
         ' The same "---" cutoff as on the colour-rendering tab is applied to the temperature label
         ' here.
-        If MonitorValue.ColorTemperature.Tcp > 2300000.0F Then
+        If MonitorValue.ColorTemperature.Tcp > CALCUL_NG_CHK_VALUE Then
             StatusLabel_1931_Tcp.Text = My.Resources.MyResources.ReString_Tcp + " = " + "---K"
         Else
             If IsAmbient_MonitorValue() Then
@@ -315,8 +315,8 @@ Partial Public Class frm_Monitor
         End If
 
         ' x and y are formatted within 0 to 1 with four decimals.
-        StatusLabel_1931_x.Text += StringConvert(MonitorValue.CIE1931Axis.x_Value, 0, 1, 4, "")
-        StatusLabel_1931_y.Text += StringConvert(MonitorValue.CIE1931Axis.y_Value, 0, 1, 4, "")
+        StatusLabel_1931_x.Text += StringConvert(MonitorValue.CIE1931Axis.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+        StatusLabel_1931_y.Text += StringConvert(MonitorValue.CIE1931Axis.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
 
         '■■■ 軸ラベルの整形 ■■■
         CIE1931chart.ChartAreas(0).AxisX.LabelStyle.Format = "#0.0"

@@ -107,7 +107,7 @@ Partial Public Class frm_Monitor
       StatusLabel_SD_DegialFile.Visible = False
 
       'Tcpが範囲外なら---Kを表示する
-      If (2300000 < MonitorValue.ColorTemperature.Tcp) Then
+      If (CALCUL_NG_CHK_VALUE < MonitorValue.ColorTemperature.Tcp) Then
         ' On C7000, a Tcp above 2300000 is shown as ---K before any ambient or flash limits are
         ' applied.
         StatusLabel_SD_TCP.Text = My.Resources.MyResources.ReString_Tcp & " = ---K"
@@ -121,7 +121,7 @@ Partial Public Class frm_Monitor
 
     If ModelType = MODEL_CODE.MODEL_C7000 Then
       ' Peak wavelength is limited to 380..780 nm, the same span the six colour bands cover.
-      StatusLabel_SD_PeakWL.Text = My.Resources.MyResources.ReString_PeakWaveLength & " = " & StringConvert(MonitorValue.PeakWaveLength.Wavelength, 380, 780, 0, "nm")
+      StatusLabel_SD_PeakWL.Text = My.Resources.MyResources.ReString_PeakWaveLength & " = " & StringConvert(MonitorValue.PeakWaveLength.Wavelength, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "nm")
     Else
       StatusLabel_SD_PeakWL.Visible = False
       ' When the peak label is hidden, the Tcp label is widened by 100 pixels.
@@ -152,27 +152,27 @@ Partial Public Class frm_Monitor
       ' example, a peak of 0.003 gives YAxis 7: values are multiplied by 1000 and the axis maximum
       ' is 5, so the peak plots as 3. Anything above 100 also gets 17.
       Select Case (MonitorValue.PeakWaveLength.Intensity)
-        Case Is <= 9.999999974752427E-07
+        Case Is <= 1.0E-6F
           MonitorValue.YAxis = 2        'μW/Sr/m2/nm
-        Case Is <= 9.999999747378752E-06
+        Case Is <= 1.0E-5F
           MonitorValue.YAxis = 3
-        Case Is <= 9.999999747378752E-05
+        Case Is <= 1.0E-4F
           MonitorValue.YAxis = 4
-        Case Is <= 0.0010000000474974513
+        Case Is <= 0.001F
           MonitorValue.YAxis = 5
-        Case Is <= 0.0020000000949949026
+        Case Is <= 0.002F
           MonitorValue.YAxis = 6
-        Case Is <= 0.004999999888241291
+        Case Is <= 0.005F
           MonitorValue.YAxis = 7
-        Case Is <= 0.009999999776482582
+        Case Is <= 0.01F
           MonitorValue.YAxis = 8
-        Case Is <= 0.019999999552965164
+        Case Is <= 0.02F
           MonitorValue.YAxis = 9
-        Case Is <= 0.050000000745058060
+        Case Is <= 0.05F
           MonitorValue.YAxis = 10
-        Case Is <= 0.100000001490116120
+        Case Is <= 0.1F
           MonitorValue.YAxis = 11
-        Case Is <= 0.200000002980232240
+        Case Is <= 0.2F
           MonitorValue.YAxis = 12
         Case Is <= 0.5
           MonitorValue.YAxis = 13
@@ -217,26 +217,26 @@ Partial Public Class frm_Monitor
         wlx = MonitorValue.RelativeIntensity.Value(i).Wavelength
         wlx = CInt(wlx)     '少数点以下の誤差を無くす為に、int値に丸め
         '基本色の表示
-        If (wlx <= 450) Then                                                                          '
+        If (wlx <= SPECTRAL_AREA1_MAX) Then                                                           '
           ' Each boundary wavelength (450, 480, 535, 580, 600) is added to both neighbouring
           ' series so the spline areas meet without a gap. This relies on the CInt rounding above,
           ' because an unrounded 450.2 would match neither equality test.
           SpectralGraphValue(0).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 380-450nm 範囲 
         End If                                                                                        '
         '基本色の補完色の表示
-        If ((wlx >= 450) And (wlx <= 480)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA2_MIN) And (wlx <= SPECTRAL_AREA2_MAX)) Then                         '
           SpectralGraphValue(1).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 450-480nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 480) And (wlx <= 535)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA3_MIN) And (wlx <= SPECTRAL_AREA3_MAX)) Then                         '
           SpectralGraphValue(2).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 480-535nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 535) And (wlx <= 580)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA4_MIN) And (wlx <= SPECTRAL_AREA4_MAX)) Then                         '
           SpectralGraphValue(3).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 535-580nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 580) And (wlx <= 600)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA5_MIN) And (wlx <= SPECTRAL_AREA5_MAX)) Then                         '
           SpectralGraphValue(4).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 580-600nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 600)) Then                                                                        '
+        If ((wlx >= SPECTRAL_AREA6_MIN)) Then                                                         '
           SpectralGraphValue(5).Points.AddXY(wlx, MonitorValue.RelativeIntensity.Value(i).Intensity)  ' > 600-780nm 範囲 
         End If                                                                                        '
       Next i
@@ -249,25 +249,25 @@ Partial Public Class frm_Monitor
         wlx = MonitorValue.Spectrum_1nmStep.Value(i).Wavelength
         wlx = CInt(wlx)     '少数点以下の誤差を無くす為に、int値に丸め
         '基本色の表示
-        If (wlx <= 450) Then                                                                          '
+        If (wlx <= SPECTRAL_AREA1_MAX) Then                                                           '
           ' Same band split as the relative graph, but intensities are multiplied by unit_val. For
           ' example, 5E-6 with YAxis 3 plots as 5 on a 0..10 axis.
           SpectralGraphValue(0).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 380-450nm 範囲 
         End If                                                                                        '
         '基本色の補完色の表示
-        If ((wlx >= 450) And (wlx <= 480)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA2_MIN) And (wlx <= SPECTRAL_AREA2_MAX)) Then                         '
           SpectralGraphValue(1).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 450-480nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 480) And (wlx <= 535)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA3_MIN) And (wlx <= SPECTRAL_AREA3_MAX)) Then                         '
           SpectralGraphValue(2).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 480-535nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 535) And (wlx <= 580)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA4_MIN) And (wlx <= SPECTRAL_AREA4_MAX)) Then                         '
           SpectralGraphValue(3).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 535-580nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 580) And (wlx <= 600)) Then                                                       '
+        If ((wlx >= SPECTRAL_AREA5_MIN) And (wlx <= SPECTRAL_AREA5_MAX)) Then                         '
           SpectralGraphValue(4).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 580-600nm 範囲 
         End If                                                                                        '
-        If ((wlx >= 600)) Then                                                                        '
+        If ((wlx >= SPECTRAL_AREA6_MIN)) Then                                                         '
           SpectralGraphValue(5).Points.AddXY(wlx, MonitorValue.Spectrum_1nmStep.Value(i).Intensity * unit_val)  ' > 600-780nm 範囲 
         End If                                                                                        '
       Next i

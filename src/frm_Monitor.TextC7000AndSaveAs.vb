@@ -20,9 +20,9 @@ Partial Public Class frm_Monitor
         ' Defaults are the exposure strings. They are swapped for the illuminance strings only in
         ' ambient mode, so every other mode labels the reading as exposure.
         Dim blnAmbient As Boolean = False
-        Dim ReString_Illuminance As String = My.Resources.MyResources.ReString_Exposure
-        Dim ReString_Unitlx As String = My.Resources.MyResources.ReString_Unitlxs
-        Dim ReString_Unitfc As String = My.Resources.MyResources.ReString_Unitfcs
+        Dim Param_StrLx As String = My.Resources.MyResources.ReString_Exposure
+        Dim Param_StrLxUnit As String = My.Resources.MyResources.ReString_Unitlxs
+        Dim Param_StrFcUnit As String = My.Resources.MyResources.ReString_Unitfcs
 
         ' Title
         Me.Label_C7000Title.Text = MonitorValue.Title
@@ -37,9 +37,9 @@ Partial Public Class frm_Monitor
                 blnAmbient = True
                 Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.MyResources.ReString_MeasMode_Ambient
 
-                ReString_Illuminance = My.Resources.MyResources.ReString_Illuminance
-                ReString_Unitlx = My.Resources.MyResources.ReString_Unitlx
-                ReString_Unitfc = My.Resources.MyResources.ReString_Unitfc
+                Param_StrLx = My.Resources.MyResources.ReString_Illuminance
+                Param_StrLxUnit = My.Resources.MyResources.ReString_Unitlx
+                Param_StrFcUnit = My.Resources.MyResources.ReString_Unitfc
             Case MEAS_MODE.MODE_CORDLESS
                 Me.StatusLabel_C7000Text_MeasMode.Text = Me.StatusLabel_C7000Text_MeasMode.Text & My.Resources.MyResources.ReString_MeasMode_Cordless
             Case MEAS_MODE.MODE_CORDIN
@@ -49,10 +49,10 @@ Partial Public Class frm_Monitor
         'View Angle
 
         Me.Label_C7000Angle.Text = My.Resources.MyResources.ReString_ViewAngle & " = " & _
-            CStr(CSng(IIf(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10"))) & My.Resources.MyResources.ReString_ViewAngle_Unit
+            If(MonitorValue.DegType = DEG_TYPE.DEG_2, "2", "10") & My.Resources.MyResources.ReString_ViewAngle_Unit
 
         ' Color Temperature
-        If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
+        If (CALCUL_NG_CHK_VALUE < MonitorValue.ColorTemperature.Tcp) Then
             ' A Tcp above 2,300,000 K is shown as "---". The same test blanks Delta uv and every
             ' rendering index below.
             Me.Label_C7000Tcp.Text = My.Resources.MyResources.ReString_Tcp & " = ---K"
@@ -69,12 +69,12 @@ Partial Public Class frm_Monitor
         End If
 
         ' Delta uv
-        If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
+        If (CALCUL_NG_CHK_VALUE < MonitorValue.ColorTemperature.Tcp) Then
             Me.Label_C7000Duv.Text = My.Resources.MyResources.ReString_Deltauv & " = ---"
         Else
             ' Delta uv is shown to 4 decimals within -0.1 to 0.1.
             Me.Label_C7000Duv.Text = My.Resources.MyResources.ReString_Deltauv & " = " & _
-                StringConvert(MonitorValue.ColorTemperature.Delta_uv, -0.1F, 0.1F, 4, "")
+                StringConvert(MonitorValue.ColorTemperature.Delta_uv, LIMITO_LOW_DUV, LIMITO_HIGH_DUV, 4, "")
         End If
 
         ' Exposure
@@ -82,12 +82,12 @@ Partial Public Class frm_Monitor
             If blnAmbient Then
                 ' Ambient readings are shown within 1 to 200,000 lx. Other modes are shown within
                 ' 20 to 20,480 lx.
-                Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                    StringConvert_LUX(MonitorValue.Illuminance.lx, 1.0, 200000.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                    StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
             Else
 
-                Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                    StringConvert_LUX(MonitorValue.Illuminance.lx, 20.0, 20480.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                    StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
             End If
             ' When feet-candle display is disabled, only lux is shown and the second label is
             ' cleared.
@@ -96,33 +96,33 @@ Partial Public Class frm_Monitor
             Select Case IllumiUnit
                 Case ILLUMI_UNIT_TYPE.LX_FC
                     If blnAmbient Then
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.lx, 1.0, 200000.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
 
                         ' The fc limits are the lux limits converted at 1 fc = 10.764 lx. For
                         ' example, 200,000 / 10.764 gives about 18,580.607, and 1 / 10.764 gives
                         ' about 0.093.
-                        Me.Label_C7000Fc.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY, ReString_Unitfc)
+                        Me.Label_C7000Fc.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                     Else
 
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.lx, 20.0, 20480.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
 
                         ' Same conversion for the non-ambient range: 20 / 10.764 gives about
                         ' 1.858, and 20,480 / 10.764 gives about 1,902.654.
-                        Me.Label_C7000Fc.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY, ReString_Unitfc)
+                        Me.Label_C7000Fc.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                     End If
 
                 Case ILLUMI_UNIT_TYPE.LX_ONLY
                     If blnAmbient Then
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.lx, 1.0, 200000.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LX, LIMITO_HIGH_LX, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         Me.Label_C7000Fc.Text = ""
                     Else
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.lx, 20.0, 20480.0, ILLUMI_UNIT_TYPE.LX_ONLY, ReString_Unitlx)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.lx, LIMITO_LOW_LXS, LIMITO_HIGH_LXS, ILLUMI_UNIT_TYPE.LX_ONLY, Param_StrLxUnit)
                         Me.Label_C7000Fc.Text = ""
                     End If
 
@@ -130,12 +130,12 @@ Partial Public Class frm_Monitor
                     If blnAmbient Then
                         ' In foot-candle-only mode the fc value goes into the lux label, and the
                         ' fc label is left empty.
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.fc, 0.093F, 18580.607F, ILLUMI_UNIT_TYPE.FT_ONLY, ReString_Unitfc)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FC, LIMITO_HIGH_FC, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                         Me.Label_C7000Fc.Text = ""
                     Else
-                        Me.Label_C7000Lx.Text = ReString_Illuminance & " = " & _
-                            StringConvert_LUX(MonitorValue.Illuminance.fc, 1.858F, 1902.654F, ILLUMI_UNIT_TYPE.FT_ONLY, ReString_Unitfc)
+                        Me.Label_C7000Lx.Text = Param_StrLx & " = " & _
+                            StringConvert_LUX(MonitorValue.Illuminance.fc, LIMITO_LOW_FCS, LIMITO_HIGH_FCS, ILLUMI_UNIT_TYPE.FT_ONLY, Param_StrFcUnit)
                         Me.Label_C7000Fc.Text = ""
                     End If
 
@@ -145,7 +145,7 @@ Partial Public Class frm_Monitor
 
         'Wavelenght
         Me.Label_C7000Peak.Text = My.Resources.MyResources.ReString_PeakWaveLength & " = " & _
-            StringConvert(MonitorValue.PeakWaveLength.Wavelength, 380.0, 780.0, 0, "nm")
+            StringConvert(MonitorValue.PeakWaveLength.Wavelength, LIMITO_LOW_PEAKWL, LIMITO_HIGH_PEAKWL, 0, "nm")
 
 
         ' Tristimulus Value
@@ -153,51 +153,51 @@ Partial Public Class frm_Monitor
         ' The 2° and 10° observers differ only in the label resources. The values come from the
         ' same fields in both cases, including CIE1931Axis for the CIE 1964 coordinates.
         If MonitorValue.DegType = DEG_TYPE.DEG_2 Then
-            Me.Label_C7000X.Text = "X = " & StringConvert(MonitorValue.Tristimulus.X_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Y.Text = "Y = " & StringConvert(MonitorValue.Tristimulus.Y_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Z.Text = "Z = " & StringConvert(MonitorValue.Tristimulus.Z_Value, 0.0, 1000000.0, 4, "")
+            Me.Label_C7000X.Text = "X = " & StringConvert(MonitorValue.Tristimulus.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
+            Me.Label_C7000Y.Text = "Y = " & StringConvert(MonitorValue.Tristimulus.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
+            Me.Label_C7000Z.Text = "Z = " & StringConvert(MonitorValue.Tristimulus.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
 
             Me.Label_C7000_CIE1931.Text = My.Resources.MyResources.ReString_GraphCIE1931
             ' Chromaticity coordinates are shown to 4 decimals within 0 to 1.
-            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1931xx & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1931yy & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1931zz & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1931xx & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1931yy & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1931zz & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
 
             Me.Label_C7000_CIE1976.Text = My.Resources.MyResources.ReString_CIE1976
-            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
         Else
 
-            Me.Label_C7000X.Text = My.Resources.MyResources.ReString_TristimulusX10deg & " = " & StringConvert(MonitorValue.Tristimulus.X_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Y.Text = My.Resources.MyResources.ReString_TristimulusY10deg & " = " & StringConvert(MonitorValue.Tristimulus.Y_Value, 0.0, 1000000.0, 4, "")
-            Me.Label_C7000Z.Text = My.Resources.MyResources.ReString_TristimulusZ10deg & " = " & StringConvert(MonitorValue.Tristimulus.Z_Value, 0.0, 1000000.0, 4, "")
+            Me.Label_C7000X.Text = My.Resources.MyResources.ReString_TristimulusX10deg & " = " & StringConvert(MonitorValue.Tristimulus.X_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
+            Me.Label_C7000Y.Text = My.Resources.MyResources.ReString_TristimulusY10deg & " = " & StringConvert(MonitorValue.Tristimulus.Y_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
+            Me.Label_C7000Z.Text = My.Resources.MyResources.ReString_TristimulusZ10deg & " = " & StringConvert(MonitorValue.Tristimulus.Z_Value, LIMITO_LOW_TRIST, LIMITO_HIGH_TRIST, 4, "")
 
             ' CIE1931 x&y&z
             Me.Label_C7000_CIE1931.Text = My.Resources.MyResources.ReString_GraphCIE1964
             ' The CIE1931Axis fields carry the 10° coordinates here; only the labels change to CIE
             ' 1964.
-            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1964xx10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1964yy10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1964zz10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000sx.Text = My.Resources.MyResources.ReString_CIE1964xx10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.x_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000sy.Text = My.Resources.MyResources.ReString_CIE1964yy10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.y_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000sz.Text = My.Resources.MyResources.ReString_CIE1964zz10deg & " = " & StringConvert(MonitorValue.CIE1931Axis.z_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
 
             ' CIE1976 us&vs
             Me.Label_C7000_CIE1976.Text = My.Resources.MyResources.ReString_CIE1976
-            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, 0.0F, 1.0F, 4, "")
-            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, 0.0F, 1.0F, 4, "")
+            Me.Label_C7000ud.Text = My.Resources.MyResources.ReString_CIE1976uu10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.ud_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
+            Me.Label_C7000vd.Text = My.Resources.MyResources.ReString_CIE1976vv10deg & " = " & StringConvert(MonitorValue.CIE1976Axis.vd_Value, LIMITO_LOW_CIE, LIMITO_HIGH_CIE, 4, "")
         End If
 
         ' DWL
         Me.Label_C7000rd.Text = My.Resources.MyResources.ReString_DWL & " = " & _
-            StringConvert(MonitorValue.DominantWaveLength.DWL, -780.0, 780.0, 0, "nm")
+            StringConvert(MonitorValue.DominantWaveLength.DWL, LIMITO_LOW_DWL, LIMITO_HIGH_DWL, 0, "nm")
 
         ' Excitation Purity
         Me.Label_C7000pe.Text = My.Resources.MyResources.ReString_pe & " = " & _
-            StringConvert(MonitorValue.DominantWaveLength.ExcitationPurity, 0.0F, 100.0F, 2, "%")
+            StringConvert(MonitorValue.DominantWaveLength.ExcitationPurity, LIMITO_LOW_PE, LIMITO_HIGH_PE, 2, "%")
 
         ' CRI
         Me.Label_C7000_CRI.Text = My.Resources.MyResources.ReString_CRI
 
-        If (2300000.0F < MonitorValue.ColorTemperature.Tcp) Then
+        If (CALCUL_NG_CHK_VALUE < MonitorValue.ColorTemperature.Tcp) Then
             Me.Label_C7000Ra.Text = "Ra = ---"
             Me.Label_C7000R1.Text = "R1 = ---"
             Me.Label_C7000R2.Text = "R2 = ---"
@@ -216,23 +216,23 @@ Partial Public Class frm_Monitor
             Me.Label_C7000R15.Text = "R15 = ---"
         Else
             ' Ra and every Ri are shown to 1 decimal within -100 to 100.
-            Me.Label_C7000Ra.Text = "Ra = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ra, -100.0, 100.0, 1, "")
+            Me.Label_C7000Ra.Text = "Ra = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ra, LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
             ' Ri is zero-based, so Ri(0) is shown as R1 and Ri(14) as R15.
-            Me.Label_C7000R1.Text = "R1 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(0), -100.0, 100.0, 1, "")
-            Me.Label_C7000R2.Text = "R2 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(1), -100.0, 100.0, 1, "")
-            Me.Label_C7000R3.Text = "R3 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(2), -100.0, 100.0, 1, "")
-            Me.Label_C7000R4.Text = "R4 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(3), -100.0, 100.0, 1, "")
-            Me.Label_C7000R5.Text = "R5 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(4), -100.0, 100.0, 1, "")
-            Me.Label_C7000R6.Text = "R6 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(5), -100.0, 100.0, 1, "")
-            Me.Label_C7000R7.Text = "R7 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(6), -100.0, 100.0, 1, "")
-            Me.Label_C7000R8.Text = "R8 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(7), -100.0, 100.0, 1, "")
-            Me.Label_C7000R9.Text = "R9 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(8), -100.0, 100.0, 1, "")
-            Me.Label_C7000R10.Text = "R10 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(9), -100.0, 100.0, 1, "")
-            Me.Label_C7000R11.Text = "R11 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(10), -100.0, 100.0, 1, "")
-            Me.Label_C7000R12.Text = "R12 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(11), -100.0, 100.0, 1, "")
-            Me.Label_C7000R13.Text = "R13 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(12), -100.0, 100.0, 1, "")
-            Me.Label_C7000R14.Text = "R14 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(13), -100.0, 100.0, 1, "")
-            Me.Label_C7000R15.Text = "R15 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(14), -100.0, 100.0, 1, "")
+            Me.Label_C7000R1.Text = "R1 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(0), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R2.Text = "R2 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(1), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R3.Text = "R3 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(2), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R4.Text = "R4 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(3), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R5.Text = "R5 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(4), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R6.Text = "R6 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(5), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R7.Text = "R7 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(6), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R8.Text = "R8 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(7), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R9.Text = "R9 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(8), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R10.Text = "R10 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(9), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R11.Text = "R11 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(10), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R12.Text = "R12 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(11), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R13.Text = "R13 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(12), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R14.Text = "R14 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(13), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
+            Me.Label_C7000R15.Text = "R15 = " & StringConvert(MonitorValue.ColorRenditionIndexes.Ri(14), LIMITO_LOW_CRI, LIMITO_HIGH_CRI, 1, "")
         End If
 
         ' Pakuo Koyou Mitsudo 
@@ -240,7 +240,7 @@ Partial Public Class frm_Monitor
         ' The text is filled in even when the label is hidden, so it is already correct if
         ' PPFD_Enable turns on.
         Me.Label_C7000PPFD.Text = My.Resources.MyResources.ReString_PPFD & " = " & _
-            StringConvert(MonitorValue.PPFD, 0.0, 9999.9F, 1, My.Resources.MyResources.ReString_PPFD_Unit)
+            StringConvert(MonitorValue.PPFD, LIMITO_LOW_PPFD, LIMITO_HIGH_PPFD, 1, My.Resources.MyResources.ReString_PPFD_Unit)
 
     End Sub
 
