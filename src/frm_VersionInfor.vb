@@ -1,6 +1,6 @@
 Public Class frm_VersionInfor
 
-    Private Sub frm_VersionInforvb_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_VersionInfor_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim bitmap As Bitmap = New Bitmap(32, 32)
         Dim graphics As Graphics = graphics.FromImage(bitmap)
         
