@@ -8,12 +8,16 @@ export MONO_IOMAP=all
 # Uses DISPLAY from the environment, else starts an Xvfb of its own.
 need_display() {
   if [ -z "${DISPLAY:-}" ]; then
-    local n=$((90 + RANDOM % 9))
-    Xvfb ":$n" -screen 0 1280x1024x24 >/dev/null 2>&1 &
+    local ready
+    ready=$(mktemp)
+    # -displayfd: a free display, whose number it writes once it takes connections. -noreset: a program
+    # that connects while the server resets, after its last client has left, finds no display.
+    Xvfb -displayfd 3 -noreset -screen 0 1280x1024x24 3>"$ready" >/dev/null 2>&1 &
     xvfb_pid=$!
     trap 'kill $xvfb_pid 2>/dev/null || true' EXIT
-    export DISPLAY=":$n"
-    sleep 1
+    for _ in $(seq 100); do [ -s "$ready" ] && break; sleep 0.1; done
+    export DISPLAY=":$(cat "$ready")"
+    rm -f "$ready"
   fi
 }
 
@@ -33,10 +37,11 @@ case "${1:-}" in
     out=$(mktemp)
     set +e
     # To a file, not a pipe: a stand-in left running by a failed test must not hold the output open.
-    # A test that hangs is named after two minutes (tests/xunit.runner.json) and ends the run after 15.
-    timeout 900 mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow -diagnostics > "$out" 2>&1
+    # A test that hangs is named after two minutes (tests/xunit.runner.json) and ends the run after 15,
+    # when SIGQUIT has Mono print each thread's stack.
+    timeout -s QUIT -k 30 900 mono "$runner" "$top/tests/bin/Debug/net48/C700Utility.Tests.dll" -noshadow -diagnostics > "$out" 2>&1
     rc=$?
-    [ "$rc" -ne 124 ] || echo "the tests did not end within 15 minutes" >> "$out"
+    [ "$rc" -ne 124 ] && [ "$rc" -ne 137 ] || echo "the tests did not end within 15 minutes" >> "$out"
     cat "$out"
     set -e
     sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" |
